@@ -68,6 +68,9 @@ Partial Public Class TorroRa
                 If iPage = 1824 Then
                     iFaza = 50
                     iPage = 2048
+                    ' Cleared as before phase 150, so an all-0xFF block read last cannot end phase
+                    ' 50 before its first read.
+                    iKolFF = 0
                 Else
                     sReadFlash(iPage, 32)
                 End If
@@ -332,6 +335,7 @@ Partial Public Class TorroRa
                     If tsmRus.Checked = True Then tsslbLoadInd.Text = "В доступе отказано!"
                     If tsmEng.Checked = True Then tsslbLoadInd.Text = "Access denied!"
                     iFaza = 59
+                    Exit Sub
                 End If
                 If iKontrolAdresa = iPage Then
                     iFaza = 110
@@ -836,11 +840,15 @@ Partial Public Class TorroRa
                     Else
                         iFaza = 450
                         iPage = 61440
+                        ' Cleared for the same reason before phase 450.
+                        iKolFF = 0
                     End If
 
                 ElseIf iPage = 60576 Then
                     iFaza = 450
                     iPage = 61440
+                    ' Cleared for the same reason before phase 450.
+                    iKolFF = 0
                 Else
                     sReadFlash(iPage, 32)
                 End If
@@ -873,6 +881,7 @@ Partial Public Class TorroRa
                     If tsmRus.Checked = True Then tsslbLoadInd.Text = "В доступе отказано!"
                     If tsmEng.Checked = True Then tsslbLoadInd.Text = "Access denied!"
                     iFaza = 59
+                    Exit Sub
                 End If
                 If iKontrolAdresa = iPage Then
                     iFaza = 510

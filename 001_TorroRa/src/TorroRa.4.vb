@@ -77,7 +77,7 @@ Partial Public Class TorroRa
             rbKlineProtocolKline.Checked = True
         ElseIf (bufferFlash(2061) And &H8) <> 0 Then   '1
             rbOmnicommProtocolKline.Checked = True
-        ElseIf (bufferFlash(2062) And &H10) <> 0 Then   '2
+        ElseIf (bufferFlash(2061) And &H10) <> 0 Then   '2
             rbModBUSProtocolKline.Checked = True
         End If
 

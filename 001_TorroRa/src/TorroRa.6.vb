@@ -414,4 +414,156 @@ Partial Public Class TorroRa
         sRaschetTablic()
 
     End Sub
+
+    ''' <summary>
+    ''' Writer for CAN and RS H2.0 devices: builds bufferFlashFile in the layout that
+    ''' sRazborFlashRS_CAN reads, at the same indexes, then starts table calculation.
+    ''' </summary>
+    Private Sub psKofigCAN()
+        Dim i As Integer
+        Dim iAdr As Integer
+        Dim bAdr As Byte
+
+        ' Every byte or bit not written below keeps its value from bufferFlash.
+        For i = 0 To 8192
+            bufferFlashFile(i) = bufferFlash(i)
+        Next
+
+        ' The password goes where psKonfigKalibrTarir puts it, 1026 and 1027 moved up by 1024.
+        bufferFlashFile(2050) = (u32Password >> 16) Mod 256
+        bufferFlashFile(2051) = (u32Password >> 24) Mod 256
+
+        'Режим работы прибора 2060.0-3
+        Dim rbMode() As RadioButton = {rbSensorsCAN, rbCalibratorDUT, rbSummator, rbSummator1rashod, rbDifference01, rbDifference02, _
+            rbAnalogSensor, rbChastotnSensor, rbImpulsSensor, rbTenzoSensors, rbSystemWeight}
+        For i = 0 To rbMode.Length - 1
+            If rbMode(i).Checked = True Then bufferFlashFile(2060) = (bufferFlashFile(2060) And &HF0) Or i
+        Next
+
+        'Интерфейсы, протоколы, подтяжки и терминаторы: бит i + 4 от 2060.0 (Nothing - бит не используется)
+        Dim oBit() As Object = {rbInternalNetworkKline, rbExternalNetworkKline, rbAnalogInput, rbImpulsInput, _
+            rbChastotnInput, cbPodtagkaKline, rbKlineProtocolKline, rbOmnicommProtocolKline, rbModBUSProtocolKline, Nothing, Nothing, rbInternalNetworkRS485_1, _
+            rbExternalNetworkRS485_1, cbPodtagkaRS485_1, cbTerminatorRS485_1, rbKlineProtocolRS485_1, rbOmnicommProtocolRS485_1, rbModBUSProtocolRS485_1, Nothing, rbCAN, _
+            rbInternalNetworkRS485_2, rbExternalNetworkRS485_2, cbPodtuagkaRS485_2_CAN, cbTerminatorRS485_2_CAN, rbJ1939Protocol, rbKlineProtocolRS485_2, rbOmnicmmProtocolRS485_2, rbModBUSProtocolRS485_2}
+        For i = 0 To oBit.Length - 1
+            If oBit(i) IsNot Nothing Then
+                iAdr = 2060 + (i + 4) \ 8
+                If oBit(i).Checked = True Then
+                    bufferFlashFile(iAdr) = bufferFlashFile(iAdr) Or (1 << ((i + 4) Mod 8))
+                Else
+                    bufferFlashFile(iAdr) = bufferFlashFile(iAdr) And Not (1 << ((i + 4) Mod 8))
+                End If
+            End If
+        Next
+
+        psZapisChislo(2064, cbNormImp.Text, 1000, 4)
+        psZapisChislo(2068, cbDifXX.Text, 1000, 4)
+        psZapisChislo(2072, cbDifPeregryz.Text, 1000, 4)
+        psZapisChislo(2076, cbDifNakr.Text, 1000, 4)
+        psZapisSingle(2080, cbXXKoef.Text)
+        psZapisSingle(2084, cbNominKoef.Text)
+        psZapisSingle(2088, cbPeregrKoef.Text)
+        psZapisChislo(2096, cbSpeedRS485_1.Text, 1, 4)
+        psZapisChislo(2100, cbSpeedRS485_2.Text, 1, 4)
+        psZapisChislo(2104, cbAdrDisplayCAN.Text, 1, 4)
+        psZapisSingle(2124, cbMaxLoad.Text)
+        psZapisSingle(2136, cbSmeschenieAnalog.Text)
+        psZapisChislo(2140, cbAddrSumm.Text, 1, 2)
+
+        'Игнорировать адреса суммирования 2142.0 и Пассивный суммирующий прибор 2142.1
+        bufferFlashFile(2142) = bufferFlashFile(2142) And &HFC
+        If cbAddrSummIgnor.Checked = True Then bufferFlashFile(2142) = bufferFlashFile(2142) Or &H1
+        If cbPasivSummator.Checked = True Then bufferFlashFile(2142) = bufferFlashFile(2142) Or &H2
+
+        ' Ten 16-byte records from 2144: +0 column 1, +4 column 2 times 1000, +8 column 4, +10
+        ' column 3, mode nibble and the Delta sign bit &H10 at +12. A row that does not convert
+        ' keeps its copied record.
+        For i = 0 To 10 - 1
+            iAdr = 2144 + i * 16
+            Try
+                psZapisChislo(iAdr, DTSumm.Rows(i).Item(1), 1, 4)
+                psZapisChislo(iAdr + 4, DTSumm.Rows(i).Item(2), 1000, 4)
+                psZapisChislo(iAdr + 8, DTSumm.Rows(i).Item(4), 1, 2)
+                psZapisChislo(iAdr + 10, DTSumm.Rows(i).Item(3), 1, 2)
+                bufferFlashFile(iAdr + 12) = bufferFlashFile(iAdr + 12) And &HE0
+                If DTSumm.Rows(i).Item(5) = "Direct Delta +" Then
+                    bufferFlashFile(iAdr + 12) = bufferFlashFile(iAdr + 12) Or 1
+                ElseIf DTSumm.Rows(i).Item(5) = "Direct Delta -" Then
+                    bufferFlashFile(iAdr + 12) = bufferFlashFile(iAdr + 12) Or &H11
+                ElseIf DTSumm.Rows(i).Item(5) = "DifferenceT" Then
+                    bufferFlashFile(iAdr + 12) = bufferFlashFile(iAdr + 12) Or 2
+                End If
+            Catch ex As Exception
+            End Try
+        Next
+
+        'Основные настройки протокола ДЛО: 2304 + TabIndex
+        For Each ctrl As Control In gbSettingsLLSProtocol.Controls
+            If TypeOf ctrl Is ComboBox Then
+                psZapisChislo(2304 + ctrl.TabIndex, ctrl.Text, 1, 1)
+            End If
+        Next
+        psZapisChislo(2316, tbPeridGroup.Text, 1, 4)
+        psZapisChislo(2320, tbDelay.Text, 1, 4)
+        psZapisChislo(2324, tbPorogPeregr.Text, 1, 4)
+        If cbAutoVydacha.Checked = True Then
+            bufferFlashFile(2328) = bufferFlashFile(2328) Or &H1
+        Else
+            bufferFlashFile(2328) = bufferFlashFile(2328) And &HFE
+        End If
+
+        ' Sensor addresses: flag bit TabIndex Mod 4 of the nibble at 3096 (truck) or 3164
+        ' (trailer), and the address 8 bytes further on, as sRazborFlashRS_CAN reads them. Address
+        ' 00 clears the flag.
+        For Each gb As GroupBox In New GroupBox() {gbTruckTenzo, gbTrailerTenzo}
+            For Each ctrl As Control In gb.Controls
+                If TypeOf ctrl Is ComboBox Then
+                    iAdr = If(gb Is gbTruckTenzo, 3096, 3164) + 12 * (ctrl.TabIndex \ 4)
+                    Try
+                        bAdr = Convert.ToByte(ctrl.Text, 16)
+                    Catch ex As Exception
+                        bAdr = 0
+                    End Try
+                    bufferFlashFile(iAdr + 8 + ctrl.TabIndex Mod 4) = bAdr
+                    If bAdr <> 0 Then
+                        bufferFlashFile(iAdr) = bufferFlashFile(iAdr) Or (1 << (ctrl.TabIndex Mod 4))
+                    Else
+                        bufferFlashFile(iAdr) = bufferFlashFile(iAdr) And Not (1 << (ctrl.TabIndex Mod 4))
+                    End If
+                End If
+            Next
+        Next
+
+        ' sRaschetTablic writes the F1 layout and, for these devices, moves 1024..2047 up to
+        ' 2048..3071, so the settings block is put there first.
+        For i = 0 To 1024 - 1
+            bufferFlashFile(1024 + i) = bufferFlashFile(2048 + i)
+        Next
+        sRaschetTablic()
+
+    End Sub
+
+    ''' <summary>
+    ''' Writes sText times iMnog as a little-endian unsigned number of iKolByte bytes at iAdr,
+    ''' parsed as psKonfigKalibrTarir parses its fields.
+    ''' </summary>
+    Private Sub psZapisChislo(ByVal iAdr As Integer, ByVal sText As String, ByVal iMnog As Integer, ByVal iKolByte As Integer)
+        Dim u32Temp As UInt32
+        Try
+            u32Temp = Convert.ToUInt32(Convert.ToDecimal(sText) * iMnog)
+        Catch ex As Exception
+            u32Temp = Val(sText) * iMnog
+        End Try
+        Array.Copy(BitConverter.GetBytes(u32Temp), 0, bufferFlashFile, iAdr, iKolByte)
+    End Sub
+
+    Private Sub psZapisSingle(ByVal iAdr As Integer, ByVal sText As String)
+        Dim s32Temp As Single
+        Try
+            s32Temp = Convert.ToSingle(Convert.ToDecimal(sText))
+        Catch ex As Exception
+            s32Temp = Val(sText)
+        End Try
+        Array.Copy(BitConverter.GetBytes(s32Temp), 0, bufferFlashFile, iAdr, 4)
+    End Sub
 End Class

@@ -153,11 +153,11 @@ Partial Public Class TorroRa
             iPage = 100
             iFaza = 100
 
-            ' For device type 2 the blocks are shifted up by 1024. The block at 2048, holding the
+            ' For device types 2 and 3 the blocks are shifted up by 1024. The block at 2048, holding the
             ' coefficient table, moves to 4096 first, and only then is the block from 1024 copied
             ' over 2048. Reversing the two loops would lose the table. After the shift, the total
             ' at 1108 and the date at 1796 are found at 2132 and 2820.
-            If iTipPribora = 2 Then
+            If iTipPribora = 2 Or iTipPribora = 3 Then
                 For i = 0 To 1024 - 1
                     bufferFlashFile(i + 1024 * 4) = bufferFlashFile(i + 1024 * 2)
                 Next
