@@ -534,10 +534,11 @@ Partial Public Class TorroRa
             Next
         Next
 
-        ' sRaschetTablic writes the F1 layout and, for these devices, moves 1024..2047 up to
-        ' 2048..3071, so the settings block is put there first.
+        ' sRaschetTablic takes the F1 layout, as sRazborFlashF1_RS leaves an RS H1.0 image, and
+        ' moves it back into this one; the settings and the table are moved there first.
         For i = 0 To 1024 - 1
             bufferFlashFile(1024 + i) = bufferFlashFile(2048 + i)
+            bufferFlashFile(2048 + i) = bufferFlashFile(4096 + i)
         Next
         sRaschetTablic()
 

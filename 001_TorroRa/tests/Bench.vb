@@ -30,12 +30,14 @@ Public Class Bench
         If sType IsNot Nothing Then StartDevice(sType)
     End Sub
 
-    ''' <summary>Starts the line and the stand-in device playing sType.</summary>
-    Public Sub StartDevice(ByVal sType As String)
+    ''' <summary>Starts the line, unless it runs, and the stand-in device playing sType.</summary>
+    Public Sub StartDevice(ByVal sType As String, Optional ByVal sSerial As String = "")
         Dim sDevice As String = Path.Combine(Folder, "DEVICE")
-        oProcesses.Add(Process.Start("socat", "pty,raw,echo=0,link=" & Port & " pty,raw,echo=0,link=" & sDevice))
-        WaitFor(Function() File.Exists(Port) AndAlso File.Exists(sDevice), 5)
-        Dim p As New ProcessStartInfo("mono", """" & Path.Combine(Top, "stubs/Device/bin/Debug/net48/Device.exe") & """ " & sType & " " & sDevice)
+        If Not File.Exists(Port) Then
+            oProcesses.Add(Process.Start("socat", "pty,raw,echo=0,link=" & Port & " pty,raw,echo=0,link=" & sDevice))
+            WaitFor(Function() File.Exists(Port) AndAlso File.Exists(sDevice), 5)
+        End If
+        Dim p As New ProcessStartInfo("mono", """" & Path.Combine(Top, "stubs/Device/bin/Debug/net48/Device.exe") & """ " & sType & " " & sDevice & " " & sSerial)
         p.UseShellExecute = False
         oProcesses.Add(Process.Start(p))
     End Sub

@@ -1,7 +1,7 @@
 ' Stand-in for the embedded devices that 001_TorroRa and 002_BriraVel configure over a serial
-' port; no device is here. Start: Device.exe <type> <serial line>, where type is F1, RSH10, CAN or
-' RSH20 (display devices, Display.vb) or BV3, BV6 or BV12 (sensors with 3, 6 or 12 tables,
-' Sensor.vb), and the serial line is one end of a socat pty pair. It echoes every byte it hears
+' port; no device is here. Start: Device.exe <type> <serial line> [serial number], where type is
+' F1, RSH10, CAN or RSH20 (display devices, Display.vb) or BV3, BV6 or BV12 (sensors with 3, 6 or
+' 12 tables, Sensor.vb), and the serial line is one end of a socat pty pair. It echoes every byte it hears
 ' (the line is one-wire), answers the framed protocol from its own flash memory, and after a
 ' reset plays its loader for a moment, so that a firmware update finds it.
 Module Device
@@ -27,6 +27,7 @@ Module Device
             Console.Error.WriteLine("Device type: F1, RSH10, CAN, RSH20, BV3, BV6 or BV12")
             Environment.Exit(2)
         End If
+        If args.Length > 2 Then u32Serial = CUInt(args(2))
         Factory()
         oPort = New SerialPort(args(1), 19200)
         oPort.Open()
