@@ -138,6 +138,7 @@ Partial Public Class BriraVel
                         tsslbLoadInd.Text = "Access denied!"
                     End If
                     iFaza = 60 'сбросить запросы
+                    Exit Sub
                 End If
                 If iKontrolAdresa = iPage Then
                     iFaza = 110
