@@ -284,8 +284,9 @@ Partial Public Class TorroRa
         Dim bTrue As Boolean
         bTrue = sFormBufRX()
         ' Handles every complete frame already buffered in one tick. An exception in
-        ' sPriemSoobsheniy is swallowed so the remaining frames are still processed.
-        While bTrue
+        ' sPriemSoobsheniy is swallowed so the remaining frames are still processed, unless the
+        ' form was disposed by an unsupported device.
+        While bTrue And Not IsDisposed
             Try
                 sPriemSoobsheniy()
             Catch ex As Exception

@@ -220,10 +220,23 @@ Partial Public Class TorroRa
         End If
 
         Try
-            ' bufferFlashFile is replaced before parsing, so if sRazborFlashRS_CAN throws, the
-            ' buffer already holds the new file even though the status says not loaded.
+            ' bufferFlashFile is replaced before parsing, so if the parser throws, the buffer
+            ' already holds the new file even though the status says not loaded. The parser is
+            ' the one phases 50 and 450 use for the device type.
             bufferFlashFile = My.Computer.FileSystem.ReadAllBytes(sfilename)
-            sRazborFlashRS_CAN(bufferFlashFile)
+            If iTipPribora = 1 Or (iTipPribora = 2 And iVerHard < 10) Then
+                ' An RS H1.0 file holds bufferFlash as sRazborFlashF1_RS left it, in the F1
+                ' layout; it is moved back so that the parser's own move finds the RS layout.
+                If iTipPribora = 2 Then
+                    For i = 0 To 1024 - 1
+                        bufferFlashFile(4096 + i) = bufferFlashFile(2048 + i)
+                        bufferFlashFile(2048 + i) = bufferFlashFile(1024 + i)
+                    Next
+                End If
+                sRazborFlashF1_RS(bufferFlashFile)
+            Else
+                sRazborFlashRS_CAN(bufferFlashFile)
+            End If
 
             If tsmRus.Checked Then tsslbLoadInd.Text = "Данные загружены"
             If tsmEng.Checked Then tsslbLoadInd.Text = "Data is loaded"

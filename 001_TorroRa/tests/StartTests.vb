@@ -11,9 +11,14 @@ Public Module Torro
         Return f
     End Function
 
-    ''' <summary>Waits until the device is read and the counters are polled (phase 59 or later).</summary>
+    ''' <summary>
+    ''' Waits until the device is read and the counters are polled (phase 59 or later), and for the
+    ''' answer to the access request of phase 55, as a user would before the next click.
+    ''' </summary>
     Public Function Loaded(ByVal f As TorroRa.TorroRa) As Boolean
-        Return Bench.WaitFor(Function() CInt(Bench.Field(f, "iFaza")) >= 59 AndAlso CInt(Bench.Field(f, "iFaza")) < 100)
+        If Not Bench.WaitFor(Function() CInt(Bench.Field(f, "iFaza")) >= 59 AndAlso CInt(Bench.Field(f, "iFaza")) < 100) Then Return False
+        Bench.Pause(500)
+        Return True
     End Function
 
 End Module

@@ -1,0 +1,109 @@
+Public Class FormTests
+
+    <Fact>
+    Public Sub TareRowsAreAddedAndDeleted()
+        Using b As New Bench("F1")
+            Dim f = Open(b)
+            Assert.True(Loaded(f))
+            f.TabControl1.SelectedTab = f.TabPage3
+            Dim tare As DataTable = f.DataGridView1.DataSource
+            f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(0)
+            b.Reply = DialogResult.No
+            f.btnDeleteZap.PerformClick()
+            Assert.Equal(3, tare.Rows.Count)
+            b.Reply = DialogResult.Yes
+            f.btnDeleteZap.PerformClick()
+            Assert.Equal({"You want to delete current Record?", "You want to delete current Record?"}, b.Messages)
+            Assert.Equal(2, tare.Rows.Count)
+            Assert.Equal(1000D, tare.Rows(1).Item(1))
+            Assert.Equal(2, tare.Rows(1).Item(0))
+            f.btnAddZapis.PerformClick()
+            Assert.Equal(3, tare.Rows.Count)
+            Assert.Equal(10.5D, tare.Rows(2).Item(2))
+            b.Reply = DialogResult.No
+            f.btnDeleteAllZap.PerformClick()
+            Assert.Equal(3, tare.Rows.Count)
+            b.Reply = DialogResult.Yes
+            f.btnDeleteAllZap.PerformClick()
+            Assert.Equal(0, tare.Rows.Count)
+            f.btnAddZapis.PerformClick()
+            Assert.Equal(0D, tare.Rows(0).Item(2))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LanguageAndCalibrationModeAreSwitchedAndSaved()
+        Using b As New Bench("F1")
+            Dim f = Open(b)
+            Assert.True(Loaded(f))
+            f.tsmRus.PerformClick()
+            Assert.Equal("Rus", TorroRa.My.MySettings.Default.Language)
+            Assert.False(f.tsmEng.Checked)
+            Assert.Equal("Тарировка", f.TabPage3.Text)
+            Assert.True(Loaded(f))
+            Assert.Equal("Тип прибора: TELVETIA Display F1", f.lbTipPrib.Text)
+            f.tsmKalibrovka.PerformClick()
+            Assert.True(TorroRa.My.MySettings.Default.Kalibrovka)
+            Assert.Equal("Калибровка", f.TabPage3.Text)
+            Assert.False(f.btnAddZapis.Enabled)
+            f.tsmEng.PerformClick()
+            Assert.Equal("Eng", TorroRa.My.MySettings.Default.Language)
+            Assert.False(f.tsmRus.Checked)
+            Assert.False(f.btnAddZapis.Enabled)
+            f.tsmKalibrovka.PerformClick()
+            Assert.False(TorroRa.My.MySettings.Default.Kalibrovka)
+            Assert.Equal("Taring", f.TabPage3.Text)
+            Assert.True(f.btnAddZapis.Enabled)
+            Assert.True(Loaded(f))
+            Assert.Equal("Sensor Type: TELVETIA Display F1", f.lbTipPrib.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnUnsupportedDeviceClosesTheWindow()
+        Using b As New Bench("BV6")
+            Dim f = Open(b)
+            Assert.True(Bench.WaitFor(Function() f.IsDisposed, 15))
+            Assert.Equal({"The device is not supported by this software!"}, b.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheTypedPortIsOpenedAndSaved()
+        Using b As New Bench()
+            Dim f = Open(b)
+            Assert.True(Bench.WaitFor(Function() b.Messages.Count = 1, 10))
+            b.StartDevice("RSH10")
+            b.Inputs.Enqueue(b.Port & "x")
+            f.tsmComPort.PerformClick()
+            Assert.Equal("Port open Error: " & b.Port & "x! Select from Settings operating COM Port!", b.Messages(1))
+            b.Inputs.Enqueue(b.Port)
+            f.tsmComPort.PerformClick()
+            Assert.Equal(2, b.Messages.Count)
+            Assert.Equal(b.Port, TorroRa.My.MySettings.Default.ComPort)
+            Assert.True(Loaded(f))
+            Assert.Equal("Sensor Type: TELVETIA Display RS", f.lbTipPrib.Text)
+            Assert.Equal("Firmware version: 1.8", f.lbVer2.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CountersMoveAndALostDeviceIsSearchedAgain()
+        Using b As New Bench("F1")
+            Dim f = Open(b)
+            Assert.True(Loaded(f))
+            Assert.True(Bench.WaitFor(Function() f.lbPodNom.Text.StartsWith("Volume in the Mode ""Nominal"": 1234.5")))
+            Dim s As String = f.lbPodNom.Text
+            Assert.True(Bench.WaitFor(Function() f.lbPodNom.Text <> s))
+            Assert.True(String.Compare(f.lbPodNom.Text, s) > 0)
+            Assert.StartsWith("Total Time: 300.0", f.lbPodSummTime.Text)
+            Assert.StartsWith("Total Volume: 4938.0", f.lbWorkObem.Text)
+            b.StopDevice()
+            Assert.True(Bench.WaitFor(Function() f.lbTipPrib.Text = "Device Type: " AndAlso f.tsslbLoadInd.Text = "Device Search"))
+            b.StartDevice("CAN")
+            Assert.True(Loaded(f))
+            Assert.Equal("Sensor Type: TELVETIA Display CAN", f.lbTipPrib.Text)
+        End Using
+    End Sub
+
+End Class
