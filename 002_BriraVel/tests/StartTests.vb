@@ -13,9 +13,13 @@ Public Module Brira
         Return f
     End Function
 
-    ''' <summary>Waits until the device is read and its inputs are polled (phase 60).</summary>
+    ''' <summary>
+    ''' Waits until the device is read, its inputs are polled (phase 60) and the answer to the
+    ''' access request of phase 55 is in (it moves iKontrolAdresa up to iPage).
+    ''' </summary>
     Public Function Loaded(ByVal f As BriraVel.BriraVel, Optional ByVal iSeconds As Integer = 30) As Boolean
-        Return Bench.WaitFor(Function() CInt(Bench.Field(f, "iFaza")) = 60, iSeconds)
+        Return Bench.WaitFor(Function() CInt(Bench.Field(f, "iFaza")) = 60 AndAlso
+                                 CInt(Bench.Field(f, "iKontrolAdresa")) >= CInt(Bench.Field(f, "iPage")), iSeconds)
     End Function
 
     ''' <summary>Tare table k as the form holds it.</summary>
