@@ -25,8 +25,12 @@ Public Class TableTests
     Public Sub RadioButtonsSelectATableAndItsRecordsAreAddedAndDeleted()
         Using b As New Bench("BV6")
             Dim f = Open(b)
-            Assert.True(Loaded(f))
             f.TabControl1.SelectedTab = f.TabPage3
+            Assert.True(Loaded(f))
+            ' A record picked in the grid adds no empty records.
+            f.DataGridView1.Focus()
+            f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(1)
+            Assert.Equal(3, Table(f, 0).Rows.Count)
             f.RadioButton5.PerformClick()
             Assert.False(f.RadioButton1.Checked)
             Dim t As DataTable = Table(f, 4)
