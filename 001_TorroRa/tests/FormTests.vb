@@ -106,4 +106,43 @@ Public Class FormTests
         End Using
     End Sub
 
+    <Theory>
+    <InlineData("F1")>
+    <InlineData("RSH10")>
+    <InlineData("CAN")>
+    <InlineData("RSH20")>
+    Public Sub ModeAndInterfaceButtonsEnableTheirGroups(ByVal sType As String)
+        Using b As New Bench(sType)
+            Dim f = Open(b)
+            Assert.True(Loaded(f))
+            f.TabControl1.SelectedTab = f.btnReRead
+            f.rbSummator.PerformClick()
+            Assert.True(f.gbKline.Enabled)
+            Assert.True(f.rbInternalNetworkKline.Checked)
+            Assert.True(f.rbKlineProtocolKline.Checked)
+            Assert.True(f.rbModBUSProtocolKline.Enabled)
+            Assert.Equal(sType = "RSH10", f.gbRS232.Enabled)
+            Assert.Equal(sType = "RSH10" Or sType = "CAN", f.gbRS485_1.Enabled)
+            Assert.Equal(sType = "CAN" Or sType = "RSH20", f.gbRS485_2_CAN.Enabled)
+            Assert.Equal(sType <> "F1", f.rbModBUSProtocolRS485_1.Checked)
+            Assert.Equal(sType = "CAN" Or sType = "RSH20", f.rbModBUSProtocolRS485_2.Checked)
+            If f.rbInternalNetworkRS485_2.Enabled Then
+                f.rbInternalNetworkRS485_2.PerformClick()
+                Assert.True(f.rbKlineProtocolRS485_2.Checked)
+                Assert.True(f.rbOmnicmmProtocolRS485_2.Enabled)
+            End If
+            f.rbAnalogSensor.PerformClick()
+            Assert.True(f.rbAnalogInput.Checked)
+            Assert.True(f.cbSmeschenieAnalog.Enabled)
+            Assert.False(f.rbModBUSProtocolKline.Enabled)
+            Assert.Equal(sType = "RSH10", f.gbRS485_1.Enabled)
+            If sType = "CAN" Then
+                f.rbSensorsCAN.PerformClick()
+                Assert.False(f.gbKline.Enabled)
+                Assert.True(f.rbCAN.Checked)
+                Assert.True(f.rbJ1939Protocol.Checked)
+            End If
+        End Using
+    End Sub
+
 End Class
