@@ -2,10 +2,6 @@ Imports System.IO
 
 Public Class DeviceTests
 
-    Private Function Reread(ByVal f As TorroRa.TorroRa) As Boolean
-        Return Bench.WaitFor(Function() CInt(Bench.Field(f, "iFaza")) = 10) AndAlso Loaded(f)
-    End Function
-
     <Fact>
     Public Sub FactorySettingsComeBack()
         Using b As New Bench("F1")

@@ -1,10 +1,5 @@
 Public Class SaveTests
 
-    ''' <summary>Waits for a write to the device, its reset and the automatic re-read.</summary>
-    Private Function Written(ByVal f As TorroRa.TorroRa) As Boolean
-        Return Bench.WaitFor(Function() CInt(Bench.Field(f, "iFaza")) = 10) AndAlso Loaded(f)
-    End Function
-
     <Fact>
     Public Sub SavesTheSettingsOfACanDevice()
         Using b As New Bench("CAN")
@@ -28,7 +23,7 @@ Public Class SaveTests
             tare.Rows(2).Item(1) = 1500
             tare.Rows(2).Item(2) = 30
             f.btnSaveData.PerformClick()
-            Assert.True(Written(f))
+            Assert.True(Reread(f))
 
             ' Shown values are spoilt, then read again from the device.
             f.rbImpulsSensor.Checked = True
@@ -39,7 +34,7 @@ Public Class SaveTests
             summ.Clear()
             tare.Clear()
             f.btnReReadAll.PerformClick()
-            Assert.True(Bench.WaitFor(Function() CInt(Bench.Field(f, "iFaza")) = 10) AndAlso Loaded(f))
+            Assert.True(Reread(f))
 
             Assert.True(f.rbSummator.Checked)
             Assert.True(f.rbInternalNetworkRS485_2.Checked)
@@ -80,14 +75,14 @@ Public Class SaveTests
             Dim tare As DataTable = f.DataGridView1.DataSource
             tare.Rows.Add(4, 1400, 25)
             f.btnSaveDataImp.PerformClick()
-            Assert.True(Written(f))
+            Assert.True(Reread(f))
 
             f.rbImpulsSensor.Checked = True
             f.cbNormImp.Text = ""
             summ.Clear()
             tare.Clear()
             f.btnReReadImp.PerformClick()
-            Assert.True(Written(f))
+            Assert.True(Reread(f))
 
             Assert.True(f.rbAnalogSensor.Checked)
             Assert.Equal(Format(3.75, "0.000"), f.cbNormImp.Text)
@@ -124,7 +119,7 @@ Public Class SaveTests
             Next
             f.TabControl1.SelectedTab = f.btnReRead
             f.btnReReadAll.PerformClick()
-            Assert.True(Bench.WaitFor(Function() CInt(Bench.Field(f, "iFaza")) = 10) AndAlso Loaded(f))
+            Assert.True(Reread(f))
             Assert.Equal(40D, Math.Round(CDec(tare.Rows(1).Item(2)), 3))
             Assert.Equal("Calibration Date: 15.6.2024", f.lbDateKalibr.Text)
         End Using

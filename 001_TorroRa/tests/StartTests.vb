@@ -21,6 +21,11 @@ Public Module Torro
         Return True
     End Function
 
+    ''' <summary>Waits for a restart of the exchange (phase 10), such as after a write, and the read.</summary>
+    Public Function Reread(ByVal f As TorroRa.TorroRa) As Boolean
+        Return Bench.WaitFor(Function() CInt(Bench.Field(f, "iFaza")) = 10) AndAlso Loaded(f)
+    End Function
+
 End Module
 
 Public Class StartTests
