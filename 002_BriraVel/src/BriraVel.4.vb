@@ -361,6 +361,11 @@ Partial Public Class BriraVel
     End Sub
 
     Private Sub fCYTATECConfigurator_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Mono saves a setting still at its default as an empty value; assigned once, each setting
+        ' is saved with its value.
+        My.Settings.ComPort = My.Settings.ComPort
+        My.Settings.Language = My.Settings.Language
+        My.Settings.Kalibrovka = My.Settings.Kalibrovka
         If My.Settings.Language = "Eng" Then
             tsmEng.Checked = True
         End If

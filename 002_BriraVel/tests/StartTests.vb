@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Module Brira
 
     ''' <summary>Shows the main window as the program's start makes it, with the given settings.</summary>
@@ -51,24 +49,34 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub TypedPortOpensAndReadsTheDeviceABadOneShowsTheError()
-        Using b As New Bench()
-            Dim f = Open(b, "Eng")
+    Public Sub TypedPortOpensAndReadsTheDeviceABadOneShowsTheErrorAndTheSettingsAreSaved()
+        ' A first start: no saved settings, and the default port COM1 is not there.
+        Dim oSettings As BriraVel.My.MySettings = BriraVel.My.MySettings.Default
+        For Each sDir In Directory.GetDirectories(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "BriraVel.Tests_*", SearchOption.AllDirectories)
+            Directory.Delete(sDir, True)
+        Next
+        oSettings.Reload()
+        Using b As New Bench("BV3")
+            Dim f As BriraVel.BriraVel = BriraVel.My.MyProject.Forms.BriraVel
+            b.Form = f
+            f.Show()
             Assert.True(Bench.WaitFor(Function() b.Messages.Count = 1, 10))
-            b.StartDevice("BV3")
+            Assert.StartsWith("Ошибка открытия порта: COM1!", b.Messages(0))
             Dim sBad As String = b.Port & "X"
             b.Inputs.Enqueue(sBad)
             f.tsmComPort.PerformClick()
             Assert.True(Bench.WaitFor(Function() b.Messages.Count = 2, 10))
-            Assert.StartsWith("Port open Error: " & sBad & "!", b.Messages(1))
-            Assert.Equal(b.Port, BriraVel.My.MySettings.Default.ComPort)
-            BriraVel.My.MySettings.Default.ComPort = "COM1"
+            Assert.StartsWith("Ошибка открытия порта: " & sBad & "!", b.Messages(1))
             b.Inputs.Enqueue(b.Port)
             f.tsmComPort.PerformClick()
             Assert.True(Loaded(f))
-            Assert.Equal(b.Port, BriraVel.My.MySettings.Default.ComPort)
-            Assert.Equal("Serial Numder: 07012345", f.lbSerNomer.Text)
+            Assert.Equal("Серийный номер: 07012345", f.lbSerNomer.Text)
             Assert.Equal(2, b.Messages.Count)
+            ' The next start reads the port and keeps the other settings.
+            oSettings.Reload()
+            Assert.Equal(b.Port, oSettings.ComPort)
+            Assert.Equal("Rus", oSettings.Language)
+            Assert.False(oSettings.Kalibrovka)
         End Using
     End Sub
 

@@ -1,5 +1,3 @@
-Imports System.IO
-
 Public Class UpdateTests
 
     ''' <summary>A .cod file: three records of 16 bytes, the end record, then TYPE LOADER FW HW.</summary>
