@@ -15,9 +15,15 @@ Public Class TableTests
             Dim iFirst As Integer = Mv(f.Label9)
             Assert.InRange(iFirst, 1000, 1500)
             Assert.True(Bench.WaitFor(Function() Mv(f.Label9) <> iFirst, 5))
-            f.RadioButton10.PerformClick()
-            Assert.True(Bench.WaitFor(Function() Mv(f.Label9) >= 4000, 5))
-            Assert.InRange(Mv(f.Label9), 4000, 4500)
+            ' Each of the twelve buttons shows its table and the voltage of its input.
+            Dim oButtons() As RadioButton = f.gbReplTable.Controls.OfType(Of GroupBox).SelectMany(Function(g) g.Controls.OfType(Of RadioButton)).ToArray()
+            For k = 11 To 0 Step -1
+                oButtons.First(Function(r) r.TabIndex = k).PerformClick()
+                Assert.Same(Table(f, k), f.DataGridView1.DataSource)
+                Assert.Equal(1, oButtons.Count(Function(r) r.Checked))
+                Dim iInput As Integer = k \ 3 + 1
+                Assert.True(Bench.WaitFor(Function() Mv(f.Label9) >= 1000 * iInput AndAlso Mv(f.Label9) <= 1000 * iInput + 500, 5))
+            Next
         End Using
     End Sub
 
@@ -48,21 +54,26 @@ Public Class TableTests
             Assert.InRange(CInt(t.Rows(3).Item(1)), 2000, 2500)
             Assert.Equal(2000D, t.Rows(3).Item(2))
             Assert.Equal(2.5D, t.Rows(4).Item(2))
+            ' Past seven records the grid scrolls to the last ones.
+            For i = 1 To 3
+                f.btnAddZapis.PerformClick()
+            Next
+            Assert.Equal(8, t.Rows.Count)
 
             ' Delete asks first; No keeps the record.
             f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(1)
             b.Reply = DialogResult.No
             f.btnDeleteZap.PerformClick()
-            Assert.Equal(5, t.Rows.Count)
+            Assert.Equal(8, t.Rows.Count)
             b.Reply = DialogResult.Yes
             f.btnDeleteZap.PerformClick()
-            Assert.Equal(4, t.Rows.Count)
+            Assert.Equal(7, t.Rows.Count)
             Assert.Equal(3400, t.Rows(1).Item(1))
-            Assert.Equal(New Object() {1, 2, 3, 4}, t.Rows.Cast(Of DataRow).Select(Function(r) r.Item(0)).ToArray())
+            Assert.Equal(New Object() {1, 2, 3, 4, 5, 6, 7}, t.Rows.Cast(Of DataRow).Select(Function(r) r.Item(0)).ToArray())
 
             b.Reply = DialogResult.No
             f.btnDeleteAllZap.PerformClick()
-            Assert.Equal(4, t.Rows.Count)
+            Assert.Equal(7, t.Rows.Count)
             b.Reply = DialogResult.Yes
             f.btnDeleteAllZap.PerformClick()
             Assert.Equal(0, t.Rows.Count)
