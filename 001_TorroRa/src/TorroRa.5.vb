@@ -17,6 +17,11 @@ Partial Public Class TorroRa
 
     Private Sub TorroRa_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
+        ' Mono saves a setting still at its default as an empty value; assigned once, each setting
+        ' is saved with its value.
+        My.Settings.ComPort = My.Settings.ComPort
+        My.Settings.Language = My.Settings.Language
+        My.Settings.Kalibrovka = My.Settings.Kalibrovka
         If My.Settings.Language = "Eng" Then tsmEng.Checked = True
         If My.Settings.Language = "Rus" Then tsmRus.Checked = True
 

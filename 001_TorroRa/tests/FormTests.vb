@@ -70,20 +70,32 @@ Public Class FormTests
 
     <Fact>
     Public Sub TheTypedPortIsOpenedAndSaved()
+        ' A first start: no saved settings, and the default port COM1 is not there.
+        For Each sDir In IO.Directory.GetDirectories(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "TorroRa.Tests_*", IO.SearchOption.AllDirectories)
+            IO.Directory.Delete(sDir, True)
+        Next
+        TorroRa.My.MySettings.Default.Reload()
         Using b As New Bench()
-            Dim f = Open(b)
+            Dim f As TorroRa.TorroRa = TorroRa.My.MyProject.Forms.TorroRa
+            b.Form = f
+            f.Show()
             Assert.True(Bench.WaitFor(Function() b.Messages.Count = 1, 10))
+            Assert.Equal("Ошибка открытия порта: COM1! Выберите в настройках действующий COM порт!", b.Messages(0))
             b.StartDevice("RSH10")
             b.Inputs.Enqueue(b.Port & "x")
             f.tsmComPort.PerformClick()
-            Assert.Equal("Port open Error: " & b.Port & "x! Select from Settings operating COM Port!", b.Messages(1))
+            Assert.Equal("Ошибка открытия порта: " & b.Port & "x! Выберите в настройках действующий COM порт!", b.Messages(1))
             b.Inputs.Enqueue(b.Port)
             f.tsmComPort.PerformClick()
             Assert.Equal(2, b.Messages.Count)
-            Assert.Equal(b.Port, TorroRa.My.MySettings.Default.ComPort)
             Assert.True(Loaded(f))
-            Assert.Equal("Sensor Type: TELVETIA Display RS", f.lbTipPrib.Text)
-            Assert.Equal("Firmware version: 1.8", f.lbVer2.Text)
+            Assert.Equal("Тип прибора: TELVETIA Display RS", f.lbTipPrib.Text)
+            Assert.Equal("Версия прошивки: 1.8", f.lbVer2.Text)
+            ' The next start opens that port and keeps the other settings.
+            TorroRa.My.MySettings.Default.Reload()
+            Assert.Equal(b.Port, TorroRa.My.MySettings.Default.ComPort)
+            Assert.Equal("Rus", TorroRa.My.MySettings.Default.Language)
+            Assert.False(TorroRa.My.MySettings.Default.Kalibrovka)
         End Using
     End Sub
 
