@@ -15,6 +15,21 @@ Partial Public Class TorroRa
     Dim u32Password As UInt32
     Dim iTipPribora As Integer
 
+    ''' <summary>
+    ''' Titles the grids' bound columns with their table columns' names after a rename, which
+    ''' Mono's DataGridView does not do itself.
+    ''' </summary>
+    Private Sub psZagolovki(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs)
+        If e.ListChangedType <> System.ComponentModel.ListChangedType.PropertyDescriptorChanged Then Exit Sub
+        Dim iCounter As Integer
+        For iCounter = 0 To 2
+            DataGridView1.Columns(iCounter).HeaderText = DTDate.Columns(iCounter).ColumnName
+        Next
+        For iCounter = 0 To 4
+            DataGridView3.Columns(iCounter).HeaderText = DTSumm.Columns(iCounter).ColumnName
+        Next
+    End Sub
+
     Private Sub TorroRa_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Mono saves a setting still at its default as an empty value; assigned once, each setting
@@ -89,9 +104,15 @@ Partial Public Class TorroRa
             DTDate.Columns.Add("Volume, l", Type.GetType("System.Decimal"))
         End If
 
-
+        ' Mono builds a bound grid's columns again when its handle is created, for a grid on a tab
+        ' page when that tab is first shown, and the rebuilt columns lose the order and settings
+        ' given below; the handles are created before the grids are bound.
+        Dim hGrid As IntPtr = DataGridView1.Handle
+        hGrid = DataGridView3.Handle
         DataGridView1.DataSource = DTDate
         DataGridView3.DataSource = DTSumm
+        AddHandler DTDate.DefaultView.ListChanged, AddressOf psZagolovki
+        AddHandler DTSumm.DefaultView.ListChanged, AddressOf psZagolovki
         ' Index 5 places the device type after the № column and the four value columns.
         DataGridView3.Columns.Insert(5, ComboBoxColumn)
 

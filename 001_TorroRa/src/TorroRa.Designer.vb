@@ -497,6 +497,7 @@ Partial Class TorroRa
         '
         'DataGridView3
         '
+        Me.DataGridView3.AllowUserToAddRows = False
         Me.DataGridView3.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
         Me.DataGridView3.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridView3.Location = New System.Drawing.Point(7, 41)

@@ -60,6 +60,27 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub GridTitlesFollowTheLanguageAndTheMode()
+        Using b As New Bench("CAN")
+            Dim f = Open(b, "Rus")
+            Assert.True(Loaded(f))
+            f.TabControl1.SelectedTab = f.TabPage3
+            f.TabControl1.SelectedTab = f.TabPage6
+            f.tsmEng.PerformClick()
+            Assert.True(Loaded(f))
+            Dim Titles = Function(g As DataGridView) g.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText)
+            Assert.Equal({"№", "Voltage, V", "Volume, l"}, Titles(f.DataGridView1))
+            Assert.Equal({"№", "Address", "Volume, l", "Minimal Value", "Maximal Value", "Тип прибора"}, Titles(f.DataGridView3))
+            Assert.True(f.DataGridView3.Columns(0).ReadOnly)
+            Assert.Equal(10, f.DataGridView3.Rows.Count)
+            f.TabControl1.SelectedTab = f.btnReRead
+            f.rbDifference01.PerformClick()
+            f.TabControl1.SelectedTab = f.TabPage3
+            Assert.Equal({"№", "Voltage, V", "Load, t"}, Titles(f.DataGridView1))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AnUnsupportedDeviceClosesTheWindow()
         Using b As New Bench("BV6")
             Dim f = Open(b)
