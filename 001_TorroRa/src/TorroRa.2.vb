@@ -466,11 +466,10 @@ Partial Public Class TorroRa
             ' Any 192 reply clears uiNumErrorTenzo, before the status byte or address is checked.
             uiNumErrorTenzo = 0         'сбрасываем счетчик ошибок, так как идет обмен данными с тензодатчиком
 
-            ' VB And does not short-circuit, so cbAdrSensTenzo.Text is parsed as hex on every 192
-            ' reply, whatever byte 4 holds. Text that is not a hex byte makes Convert.ToByte
-            ' throw. Status 1 with a different address in byte 3 leaves iKontrolAdresa unchanged
-            ' and updates no labels.
-            If (bufferRXWork(4) = 1 And Convert.ToByte(cbAdrSensTenzo.Text, 16) = bufferRXWork(3)) Then      '=01-подключение прошло успешно (такой адрес найден)
+            ' cbAdrSensTenzo.Text is parsed as hex only for status 1, so the other statuses below
+            ' are handled whatever the field holds. Status 1 with a different address in byte 3
+            ' leaves iKontrolAdresa unchanged and updates no labels.
+            If (bufferRXWork(4) = 1 AndAlso Convert.ToByte(cbAdrSensTenzo.Text, 16) = bufferRXWork(3)) Then      '=01-подключение прошло успешно (такой адрес найден)
                 iKontrolAdresa = 100000
                 ' Here any state other than English selects Russian, unlike the blocks above that
                 ' test each language menu item separately.

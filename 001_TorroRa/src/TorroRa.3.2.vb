@@ -89,11 +89,13 @@ Partial Public Class TorroRa
                     iFaza = 55
                     If tsmRus.Checked Then tsslbLoadInd.Text = "Загрузка завершена"
                     If tsmEng.Checked Then tsslbLoadInd.Text = "Loading Data is finished"
-                    ' A parse exception is discarded and the machine still goes on to 55.
+                    ' A parse exception shows that the data is not loaded; the machine still goes
+                    ' on to 55.
                     Try
                         sRazborFlash(bufferFlash)
                     Catch ex As Exception
-
+                        If tsmRus.Checked Then tsslbLoadInd.Text = "Ошибка! Данные не загружены!"
+                        If tsmEng.Checked Then tsslbLoadInd.Text = "Error! Data is not loaded!"
                     End Try
                 Else
                     sReadFlash(iPage, 32)
@@ -117,6 +119,7 @@ Partial Public Class TorroRa
                     If tsmRus.Checked Then tsslbLoadInd.Text = "В доступе отказано!"
                     If tsmEng.Checked Then tsslbLoadInd.Text = "Access denied!"
                     iFaza = 60
+                    Exit Sub
                 End If
                 ' Equal means access was granted. Erasing starts at 1024 in 1024-byte steps.
                 If iKontrolAdresa = iPage Then ' первое устройство подключилось осталные освобождаем
@@ -294,7 +297,9 @@ Partial Public Class TorroRa
                         rtbTemp.ScrollToCaret()
                     Else
                         ' New bytes are appended after the ones already held, and the count in
-                        ' bufferRX(0) is advanced by however many arrived.
+                        ' bufferRX(0) is advanced by however many arrived. Bytes that matched no
+                        ' reply are dropped before the count, a byte, could pass 255.
+                        If bufferRX(0) > 255 - 32 Then bufferRX(0) = 0
                         bufferRX(0) += SerialPort1.Read(bufferRX, bufferRX(0) + 1, 32)
                         ' Nothing is evaluated until the expected count is reached. A reply whose
                         ' last byte matches no branch stays in the buffer and keeps growing.
@@ -555,9 +560,11 @@ Partial Public Class TorroRa
                     If tsmEng.Checked Then tsslbLoadInd.Text = "Loading Data is finished"
                     Try
                         ' sRazborFlashRS shifts the buffer into the layout sRazborFlash expects.
-                        ' Its exceptions are discarded as in case 50.
+                        ' Its exceptions are shown as in case 50.
                         sRazborFlashRS(bufferFlash)
                     Catch ex As Exception
+                        If tsmRus.Checked Then tsslbLoadInd.Text = "Ошибка! Данные не загружены!"
+                        If tsmEng.Checked Then tsslbLoadInd.Text = "Error! Data is not loaded!"
                     End Try
                 Else
                     sReadFlash(iPage, 32)
@@ -568,6 +575,7 @@ Partial Public Class TorroRa
                     If tsmRus.Checked Then tsslbLoadInd.Text = "В доступе отказано!"
                     If tsmEng.Checked Then tsslbLoadInd.Text = "Access denied!"
                     iFaza = 60
+                    Exit Sub
                 End If
                 If iKontrolAdresa = iPage Then ' первое устройство подключилось осталные освобождаем
                     iFaza = 510

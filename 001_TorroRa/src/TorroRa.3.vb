@@ -82,11 +82,13 @@ Partial Public Class TorroRa
                     iFaza = 55
                     If tsmRus.Checked = True Then tsslbLoadInd.Text = "Загрузка завершена"
                     If tsmEng.Checked = True Then tsslbLoadInd.Text = "Loading Data is finished"
-                    ' A parse exception is discarded, so the sequence still moves on to 55.
+                    ' A parse exception shows that the data is not loaded; the sequence still
+                    ' moves on to 55.
                     Try
                         sRazborFlashF1_RS(bufferFlash)
                     Catch ex As Exception
-
+                        If tsmRus.Checked = True Then tsslbLoadInd.Text = "Ошибка! Данные не загружены!"
+                        If tsmEng.Checked = True Then tsslbLoadInd.Text = "Error! Data is not loaded!"
                     End Try
                 Else
                     sReadFlash(iPage, 32)
@@ -284,8 +286,12 @@ Partial Public Class TorroRa
             Case 90
                 Timer1.Interval = 200
                 ' Calibration mode is requested at the current address. Phase 92 allows 200 ms for
-                ' the confirmation and does not retry.
-                sRezhimCalibr(Convert.ToByte(cbAdrTenzo.Text, 16))
+                ' the confirmation and does not retry; an address that is not a hex byte sends
+                ' nothing, so phase 92 reports the error.
+                Try
+                    sRezhimCalibr(Convert.ToByte(cbAdrTenzo.Text, 16))
+                Catch ex As Exception
+                End Try
                 iFaza = 92
                 iKontrolAdresa = 0
             Case 92
@@ -293,8 +299,12 @@ Partial Public Class TorroRa
                 If iKontrolAdresa = 100000 Then
                     iKontrolAdresa = 0
                     ' The new address is sent only after calibration mode was confirmed. Phase 94
-                    ' then puts the sensor into work mode at the new address.
-                    sNewAdr(Convert.ToByte(cbNewAdrTenzo.Text, 16))
+                    ' then puts the sensor into work mode at the new address; a new address that
+                    ' is not a hex byte sends nothing, so phase 94 reports the error.
+                    Try
+                        sNewAdr(Convert.ToByte(cbNewAdrTenzo.Text, 16))
+                    Catch ex As Exception
+                    End Try
                     iFaza = 94
                 Else
                     Timer1.Enabled = False
@@ -537,7 +547,10 @@ Partial Public Class TorroRa
                     Else
                         ' bufferRX(0) holds the number of bytes received so far, and data starts
                         ' at index 1, so bufferRX(bufferRX(0)) is the latest byte. A reply may
-                        ' arrive over several ticks, with up to 32 bytes appended per tick.
+                        ' arrive over several ticks, with up to 32 bytes appended per tick. Bytes
+                        ' that matched no reply are dropped before the count, a byte, could pass
+                        ' 255.
+                        If bufferRX(0) > 255 - 32 Then bufferRX(0) = 0
                         bufferRX(0) += SerialPort1.Read(bufferRX, bufferRX(0) + 1, 32)
 
                         ' Waits for the whole expected reply: 5 bytes for the greeting, 1 after
@@ -869,7 +882,8 @@ Partial Public Class TorroRa
                             sRazborFlashRS_CAN(bufferFlash)
                         End If
                     Catch ex As Exception
-
+                        If tsmRus.Checked = True Then tsslbLoadInd.Text = "Ошибка! Данные не загружены!"
+                        If tsmEng.Checked = True Then tsslbLoadInd.Text = "Error! Data is not loaded!"
                     End Try
                 Else
                     sReadFlash(iPage, 32)

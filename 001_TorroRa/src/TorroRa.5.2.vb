@@ -395,27 +395,33 @@ Partial Public Class TorroRa
                 bufferFlashFile(1120 + 11 + i * 16) = bufferTemp(1)
             End Try
 
-            'разбираем поле типа массива
-            If DTSumm.Rows(i).Item(5) = "Direct Delta +" Then
-                ' Type bits in record byte 14: "Direct Delta +" is bit 0 set and bit 1 clear;
-                ' "Direct Delta -" is bits 0 and 1 set; "DifferenceT" is bit 2 set and bit 3
-                ' clear; "DifferenceT (Shift axle)" is bits 2 and 3 set. Any other text clears
-                ' bits 0-3. Bits a branch does not touch keep the copied value.
-                bufferFlashFile(1120 + 14 + i * 16) = bufferFlashFile(1120 + 14 + i * 16) Or 1
-                bufferFlashFile(1120 + 14 + i * 16) = bufferFlashFile(1120 + 14 + i * 16) And 253
+            ' A missing row or an empty type (DBNull) throws below and clears bits 0-3, as any
+            ' other text does.
+            Try
+                'разбираем поле типа массива
+                If DTSumm.Rows(i).Item(5) = "Direct Delta +" Then
+                    ' Type bits in record byte 14: "Direct Delta +" is bit 0 set and bit 1
+                    ' clear; "Direct Delta -" is bits 0 and 1 set; "DifferenceT" is bit 2 set
+                    ' and bit 3 clear; "DifferenceT (Shift axle)" is bits 2 and 3 set. Any other
+                    ' text clears bits 0-3. Bits a branch does not touch keep the copied value.
+                    bufferFlashFile(1120 + 14 + i * 16) = bufferFlashFile(1120 + 14 + i * 16) Or 1
+                    bufferFlashFile(1120 + 14 + i * 16) = bufferFlashFile(1120 + 14 + i * 16) And 253
 
-            ElseIf DTSumm.Rows(i).Item(5) = "Direct Delta -" Then
-                bufferFlashFile(1120 + 14 + i * 16) = bufferFlashFile(1120 + 14 + i * 16) Or 3
+                ElseIf DTSumm.Rows(i).Item(5) = "Direct Delta -" Then
+                    bufferFlashFile(1120 + 14 + i * 16) = bufferFlashFile(1120 + 14 + i * 16) Or 3
 
-            ElseIf DTSumm.Rows(i).Item(5) = "DifferenceT" Then
-                bufferFlashFile(1120 + 14 + i * 16) = bufferFlashFile(1120 + 14 + i * 16) Or 4
-                bufferFlashFile(1120 + 14 + i * 16) = bufferFlashFile(1120 + 14 + i * 16) And 247
+                ElseIf DTSumm.Rows(i).Item(5) = "DifferenceT" Then
+                    bufferFlashFile(1120 + 14 + i * 16) = bufferFlashFile(1120 + 14 + i * 16) Or 4
+                    bufferFlashFile(1120 + 14 + i * 16) = bufferFlashFile(1120 + 14 + i * 16) And 247
 
-            ElseIf DTSumm.Rows(i).Item(5) = "DifferenceT (Shift axle)" Then
-                bufferFlashFile(1120 + 14 + i * 16) = bufferFlashFile(1120 + 14 + i * 16) Or 12
-            Else
+                ElseIf DTSumm.Rows(i).Item(5) = "DifferenceT (Shift axle)" Then
+                    bufferFlashFile(1120 + 14 + i * 16) = bufferFlashFile(1120 + 14 + i * 16) Or 12
+                Else
+                    bufferFlashFile(1120 + 14 + i * 16) = bufferFlashFile(1120 + 14 + i * 16) And 240
+                End If
+            Catch
                 bufferFlashFile(1120 + 14 + i * 16) = bufferFlashFile(1120 + 14 + i * 16) And 240
-            End If
+            End Try
         Next
 
         ' This is called only after every byte above has been set.

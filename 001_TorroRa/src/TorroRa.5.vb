@@ -531,8 +531,12 @@ Partial Public Class TorroRa
         bufferTX(7) = 1
         ' The load is a decimal number from 0 to 65535, sent high byte first in bytes 8 and 9,
         ' unlike the low-byte-first flash addresses. 1500 = &H05DC gives byte 8 = 5 and byte 9 =
-        ' &HDC.
-        sFullY = Convert.ToUInt16(tbLoadTenzo.Text, 10)
+        ' &HDC. On unreadable text the request is not sent, as with the address.
+        Try
+            sFullY = Convert.ToUInt16(tbLoadTenzo.Text, 10)
+        Catch ex As Exception 'FormatException Or OverflowException
+            Exit Sub
+        End Try
         bufferTX(9) = sFullY And &HFF
         bufferTX(8) = sFullY >> 8
         bufferTX(10) = 0
@@ -564,7 +568,11 @@ Partial Public Class TorroRa
 
         bufferTX(2) = &HC0
 
-        bufferTX(3) = Convert.ToByte(cbAdrTenzo.Text, 16)
+        Try
+            bufferTX(3) = Convert.ToByte(cbAdrTenzo.Text, 16)
+        Catch ex As Exception 'FormatException Or OverflowException
+            Exit Sub
+        End Try
         bufferTX(4) = &H2
         bufferTX(5) = 0
         bufferTX(6) = adr

@@ -198,7 +198,8 @@ Partial Public Class TorroRa
         ' The default name is the device type label, then the serial number padded to six digits,
         ' then _YYMMDD_HHMMSS. For example, serial 42 at 14:05:09 gives ...000042_..._140509.
         SaveFileDialog1.FileName = lbTipPribora.Text + Format(u32SerNom, "000000") + "_" + Format(DateTime.Now.Year Mod 100, "00") + Format(DateTime.Now.Month, "00") + Format(DateTime.Now.Day, "00") + "_" + Format(DateTime.Now.Hour, "00") + Format(DateTime.Now.Minute, "00") + Format(DateTime.Now.Second, "00")
-        SaveFileDialog1.ShowDialog()
+        ' Cancel leaves the preset name in the dialog, so only OK goes on to the write.
+        If SaveFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
         Dim Path As String
         If SaveFileDialog1.FileName > "" Then
             Path = SaveFileDialog1.FileName
@@ -268,13 +269,15 @@ Partial Public Class TorroRa
                     Return
                 End If
             End If
-        End If
-        If iTipPribora = 70 Then
-            If rbFin.Checked = True Then
-                ' This only warns; the detector value in row 0 stays in the table.
-                If DTDate.Rows(0).Item(1) > 8000 Then
-                    If tsmRus.Checked = True Then MessageBox.Show("Значение детектора для данного режима выхода не должно превышать 8000! Смените диапазон датчика и повторите операцию!", "Внимание!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If tsmEng.Checked = True Then MessageBox.Show("The Value Detector for current Output Mode must not exceed 8000! Change the Range of the Sensor and repeat operation!", "Attention!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            ' As in btnDownZapis_Click, the type 70 check belongs to calibration mode, and rows are
+            ' swapped only outside it.
+            If iTipPribora = 70 Then
+                If rbFin.Checked = True Then
+                    ' This only warns; the detector value in row 0 stays in the table.
+                    If DTDate.Rows(0).Item(1) > 8000 Then
+                        If tsmRus.Checked = True Then MessageBox.Show("Значение детектора для данного режима выхода не должно превышать 8000! Смените диапазон датчика и повторите операцию!", "Внимание!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        If tsmEng.Checked = True Then MessageBox.Show("The Value Detector for current Output Mode must not exceed 8000! Change the Range of the Sensor and repeat operation!", "Attention!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    End If
                 End If
             End If
         Else

@@ -381,33 +381,39 @@ Partial Public Class TorroRa
                 bufferFlashFile(1131 + i * 16) = bufferConvert(1)
             End Try
 
-            ' Flag byte: "Direct Delta +" gives bits 1..0 = 01, "Direct Delta -" gives 11, and
-            ' "DifferenceT" sets bit 2 and clears bit 3. These three leave the other low bits as
-            ' copied. Any other text clears bits 0-3.
-            If DTSumm.Rows(i).Item(5) = "Direct Delta +" Then
-                bufferFlashFile(1134 + i * 16) = bufferFlashFile(1134 + i * 16) Or &H1
-                bufferFlashFile(1134 + i * 16) = bufferFlashFile(1134 + i * 16) And &HFD
-            ElseIf DTSumm.Rows(i).Item(5) = "Direct Delta -" Then
-                bufferFlashFile(1134 + i * 16) = bufferFlashFile(1134 + i * 16) Or &H3
-            ElseIf DTSumm.Rows(i).Item(5) = "DifferenceT" Then
-                bufferFlashFile(1134 + i * 16) = bufferFlashFile(1134 + i * 16) Or 4
-                bufferFlashFile(1134 + i * 16) = bufferFlashFile(1134 + i * 16) And &HF7
-            Else
-                bufferFlashFile(1134 + i * 16) = bufferFlashFile(1134 + i * 16) And &HF0
-            End If
+            ' A missing row or an empty type (DBNull) throws below and clears bits 0-3, as any
+            ' other text does.
+            Try
+                ' Flag byte: "Direct Delta +" gives bits 1..0 = 01, "Direct Delta -" gives 11,
+                ' and "DifferenceT" sets bit 2 and clears bit 3. These three leave the other low
+                ' bits as copied. Any other text clears bits 0-3.
+                If DTSumm.Rows(i).Item(5) = "Direct Delta +" Then
+                    bufferFlashFile(1134 + i * 16) = bufferFlashFile(1134 + i * 16) Or &H1
+                    bufferFlashFile(1134 + i * 16) = bufferFlashFile(1134 + i * 16) And &HFD
+                ElseIf DTSumm.Rows(i).Item(5) = "Direct Delta -" Then
+                    bufferFlashFile(1134 + i * 16) = bufferFlashFile(1134 + i * 16) Or &H3
+                ElseIf DTSumm.Rows(i).Item(5) = "DifferenceT" Then
+                    bufferFlashFile(1134 + i * 16) = bufferFlashFile(1134 + i * 16) Or 4
+                    bufferFlashFile(1134 + i * 16) = bufferFlashFile(1134 + i * 16) And &HF7
+                Else
+                    bufferFlashFile(1134 + i * 16) = bufferFlashFile(1134 + i * 16) And &HF0
+                End If
 
-            ' For both Direct Delta modes the +4 field is forced to 0, overriding both column 2
-            ' and the 100000 default.
-            If DTSumm.Rows(i).Item(5) = "Direct Delta +" Or _
-            DTSumm.Rows(i).Item(5) = "Direct Delta -" Then
-                'nastrojki classa 358 361
-                u32Temp = 0
-                bufferConvert = BitConverter.GetBytes(u32Temp)
-                bufferFlashFile(1124 + i * 16) = bufferConvert(0)
-                bufferFlashFile(1125 + i * 16) = bufferConvert(1)
-                bufferFlashFile(1126 + i * 16) = bufferConvert(2)
-                bufferFlashFile(1127 + i * 16) = bufferConvert(3)
-            End If
+                ' For both Direct Delta modes the +4 field is forced to 0, overriding both
+                ' column 2 and the 100000 default.
+                If DTSumm.Rows(i).Item(5) = "Direct Delta +" Or _
+                DTSumm.Rows(i).Item(5) = "Direct Delta -" Then
+                    'nastrojki classa 358 361
+                    u32Temp = 0
+                    bufferConvert = BitConverter.GetBytes(u32Temp)
+                    bufferFlashFile(1124 + i * 16) = bufferConvert(0)
+                    bufferFlashFile(1125 + i * 16) = bufferConvert(1)
+                    bufferFlashFile(1126 + i * 16) = bufferConvert(2)
+                    bufferFlashFile(1127 + i * 16) = bufferConvert(3)
+                End If
+            Catch ex As Exception
+                bufferFlashFile(1134 + i * 16) = bufferFlashFile(1134 + i * 16) And &HF0
+            End Try
         Next
 
         ' Runs only after every field is written, so table calculation sees the finished image.

@@ -222,21 +222,23 @@ Partial Public Class TorroRa
             ' in cells reads back unchanged. False overwrites an existing file instead of
             ' appending.
             sw = New StreamWriter(sFileName, False, System.Text.Encoding.GetEncoding(1251))
+            Using sw
 
-            ' Commits the cell being edited in the grid into DTDate, otherwise the last typed
-            ' value would not be written.
-            DataGridView1.EndEdit()
+                ' Commits the cell being edited in the grid into DTDate, otherwise the last
+                ' typed value would not be written.
+                DataGridView1.EndEdit()
 
-            ' Format is one row per line with columns 0, 1 and 2 joined by single spaces and ended
-            ' with CRLF. The loader splits on spaces and tabs, so a cell value containing either
-            ' would shift the following values into later columns.
-            For i = 0 To DTDate.Rows.Count - 1
-                sw.Write("" + DTDate.Rows(i).Item(0).ToString + " ")
-                sw.Write("" + DTDate.Rows(i).Item(1).ToString + " ")
-                sw.Write("" + DTDate.Rows(i).Item(2).ToString + vbCrLf)
-            Next
+                ' Format is one row per line with columns 0, 1 and 2 joined by single spaces and
+                ' ended with CRLF. The loader splits on spaces and tabs, so a cell value
+                ' containing either would shift the following values into later columns.
+                For i = 0 To DTDate.Rows.Count - 1
+                    sw.Write("" + DTDate.Rows(i).Item(0).ToString + " ")
+                    sw.Write("" + DTDate.Rows(i).Item(1).ToString + " ")
+                    sw.Write("" + DTDate.Rows(i).Item(2).ToString + vbCrLf)
+                Next
 
-            sw.Close()
+                sw.Close()
+            End Using
 
             ' Status text is set once per checked language, and the same pattern is used for every
             ' status message in this form.
@@ -301,6 +303,7 @@ Partial Public Class TorroRa
             If tsmRus.Checked = True Then tsslbLoadInd.Text = "Данные загружены"
             If tsmEng.Checked = True Then tsslbLoadInd.Text = "Data is loaded"
         Catch ex As Exception
+            If sr IsNot Nothing Then sr.Close()
             If tsmRus.Checked = True Then tsslbLoadInd.Text = "Ошибка! Данные не загружены!"
             If tsmEng.Checked = True Then tsslbLoadInd.Text = "Error! Data is not loaded!"
 

@@ -265,7 +265,6 @@ Partial Public Class TorroRa
                 DTDate.Rows(0).Item(1) = 0
             End Try
             DTDate.Rows(0).Item(2) = 0
-            ' With two rows or fewer, the handler goes on to the swap below as well.
             If (DTDate.Rows.Count > 2) Then
                 If tsmRus.Checked Then
                     MessageBox.Show("Большое количество записей! Удалите лишние записи!", "Внимание!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -276,6 +275,8 @@ Partial Public Class TorroRa
                     Exit Sub
                 End If
             End If
+            ' No rows are moved in calibration mode, as in btnDownZapis_Click.
+            Exit Sub
         End If
 
         Try
@@ -356,6 +357,8 @@ Partial Public Class TorroRa
             Try
                 buffFileCOD = My.Computer.FileSystem.ReadAllBytes(sfilename)
             Catch ex As Exception
+                If tsmRus.Checked Then tsslbLoadInd.Text = "Ошибка! Данные не загружены!"
+                If tsmEng.Checked Then tsslbLoadInd.Text = "Error! Data is not loaded!"
                 Exit Sub
             End Try
         Else

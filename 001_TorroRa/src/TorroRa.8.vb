@@ -66,7 +66,7 @@ Partial Public Class TorroRa
         lbNominKoef.Text = "Номинальный"
         lbPeregrKoef.Text = "Перегрузка"
         btnReReadImp.Text = "Прочесть данные"
-        btnSaveData.Text = "Сохранить данные"
+        btnSaveDataImp.Text = "Сохранить данные"
         btnReRead.Text = "Конфигурация"
         TabPage1.Text = "Импульсный датчик"
         TabPage2.Text = "Информация"
@@ -487,20 +487,21 @@ Partial Public Class TorroRa
             ' Code page 1251 (Windows Cyrillic) must match the encoding used in
             ' tsmiLoadTarrFromFile_Click, or non-ASCII text will not read back as written. An
             ' existing file is overwritten, not appended to.
-            Dim writer As New IO.StreamWriter(sFile, False, System.Text.Encoding.GetEncoding(1251))
-            Dim i As Integer
-            ' Ends any cell edit still open in DataGridView1 before DTDate is read.
-            DataGridView1.EndEdit()
-            For i = 0 To DTDate.Rows.Count - 1
-                ' Fields are written space-separated in column order 0, 1, 2, which is the layout
-                ' the loader splits on. A value that holds a space or tab would load into the
-                ' wrong columns. A null cell writes as empty text, and the loader reads that back
-                ' as an unset column.
-                writer.Write(DTDate.Rows(i).Item(0).ToString + " ")
-                writer.Write(DTDate.Rows(i).Item(1).ToString + " ")
-                writer.Write(DTDate.Rows(i).Item(2).ToString + vbNewLine)
-            Next
-            writer.Close()
+            Using writer As New IO.StreamWriter(sFile, False, System.Text.Encoding.GetEncoding(1251))
+                Dim i As Integer
+                ' Ends any cell edit still open in DataGridView1 before DTDate is read.
+                DataGridView1.EndEdit()
+                For i = 0 To DTDate.Rows.Count - 1
+                    ' Fields are written space-separated in column order 0, 1, 2, which is the
+                    ' layout the loader splits on. A value that holds a space or tab would load
+                    ' into the wrong columns. A null cell writes as empty text, and the loader
+                    ' reads that back as an unset column.
+                    writer.Write(DTDate.Rows(i).Item(0).ToString + " ")
+                    writer.Write(DTDate.Rows(i).Item(1).ToString + " ")
+                    writer.Write(DTDate.Rows(i).Item(2).ToString + vbNewLine)
+                Next
+                writer.Close()
+            End Using
             ' Status text is set only for the checked language item; with neither checked, the
             ' status bar keeps its old text.
             If tsmRus.Checked Then tsslbLoadInd.Text = "Данные сохранены"
@@ -524,8 +525,10 @@ Partial Public Class TorroRa
         Else
             Exit Sub
         End If
+        ' Declared outside the Try so that a failed read still closes the file.
+        Dim reader As IO.StreamReader = Nothing
         Try
-            Dim reader As New IO.StreamReader(sFile, System.Text.Encoding.GetEncoding(1251))
+            reader = New IO.StreamReader(sFile, System.Text.Encoding.GetEncoding(1251))
             linee = reader.ReadLine()
             ' The table is cleared only after the file has opened and its first line has been
             ' read. A file that cannot be opened leaves the current table unchanged, while an
@@ -557,6 +560,7 @@ Partial Public Class TorroRa
             If tsmRus.Checked Then tsslbLoadInd.Text = "Данные загружены"
             If tsmEng.Checked Then tsslbLoadInd.Text = "Data is loaded"
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
             If tsmRus.Checked Then tsslbLoadInd.Text = "Ошибка! Данные не загружены!"
             If tsmEng.Checked Then tsslbLoadInd.Text = "Error! Data is not loaded!"
         End Try

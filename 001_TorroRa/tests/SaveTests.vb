@@ -9,6 +9,7 @@ Public Class SaveTests
             f.rbSummator.Checked = True
             f.rbInternalNetworkRS485_2.Checked = True
             f.rbOmnicmmProtocolRS485_2.Checked = True
+            f.rbModBUSProtocolKline.Checked = True
             f.cbSpeedRS485_2.Text = "38400"
             Dim summ As DataTable = f.DataGridView3.DataSource
             summ.Rows(0).Item(1) = 7
@@ -27,6 +28,7 @@ Public Class SaveTests
 
             ' Shown values are spoilt, then read again from the device.
             f.rbImpulsSensor.Checked = True
+            f.rbKlineProtocolKline.Checked = True
             f.cbSpeedRS485_2.Text = "1"
             f.cbAxle1.Text = "0"
             f.tbPeridGroup.Text = "0"
@@ -39,6 +41,7 @@ Public Class SaveTests
             Assert.True(f.rbSummator.Checked)
             Assert.True(f.rbInternalNetworkRS485_2.Checked)
             Assert.True(f.rbOmnicmmProtocolRS485_2.Checked)
+            Assert.True(f.rbModBUSProtocolKline.Checked)
             Assert.Equal("38400", f.cbSpeedRS485_2.Text)
             Assert.Equal(7, summ.Rows(0).Item(1))
             Assert.Equal(2.5D, summ.Rows(0).Item(2))
@@ -72,6 +75,8 @@ Public Class SaveTests
             Dim summ As DataTable = f.DataGridView3.DataSource
             summ.Rows(1).Item(2) = 5
             summ.Rows(1).Item(5) = "DifferenceT"
+            ' A summator row deleted in the grid is written with the default record.
+            CType(f.DataGridView3.Rows(9).DataBoundItem, DataRowView).Delete()
             Dim tare As DataTable = f.DataGridView1.DataSource
             tare.Rows.Add(4, 1400, 25)
             f.btnSaveDataImp.PerformClick()
@@ -90,6 +95,8 @@ Public Class SaveTests
             Assert.Equal(5D, summ.Rows(1).Item(2))
             Assert.Equal("DifferenceT", summ.Rows(1).Item(5))
             Assert.Equal("Dominator", summ.Rows(2).Item(5))
+            Assert.Equal(10, summ.Rows.Count)
+            Assert.Equal(0, summ.Rows(9).Item(1))
             Assert.Equal(4, tare.Rows.Count)
             Assert.Equal(1400D, tare.Rows(3).Item(1))
             Assert.Equal(25D, Math.Round(CDec(tare.Rows(3).Item(2)), 3))
@@ -125,13 +132,15 @@ Public Class SaveTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub AnotherDeviceOnTheLineDeniesAccess()
-        Using b As New Bench("F1")
+    <Theory>
+    <InlineData("F1")>
+    <InlineData("CAN")>
+    Public Sub AnotherDeviceOnTheLineDeniesAccess(ByVal sType As String)
+        Using b As New Bench(sType)
             Dim f = Open(b)
             Assert.True(Loaded(f))
             b.StopDevice()
-            b.StartDevice("F1", "54321")
+            b.StartDevice(sType, "54321")
             f.TabControl1.SelectedTab = f.TabPage3
             f.btnKalibrTarir.PerformClick()
             Assert.True(Bench.WaitFor(Function() f.tsslbLoadInd.Text = "Access denied!"))

@@ -32,6 +32,8 @@ Public Class TenzoTests
             f.btnSetAdrTenzo.PerformClick()
             Assert.True(Bench.WaitFor(Function() b.Messages.Count = 3))
             Assert.Equal("Address setting error!", b.Messages(2))
+            ' The address is set whatever the calibration address field holds.
+            f.cbAdrSensTenzo.Text = ""
             f.cbAdrTenzo.Text = "C0"
             f.cbNewAdrTenzo.Text = "C4"
             f.btnSetAdrTenzo.PerformClick()

@@ -103,11 +103,12 @@ Partial Public Class BriraVel
                             tsslbLoadInd.Text = "Loading Data is finished"
                         End If
                         Try
-                            ' Any exception from parsing is discarded, so phase 55 follows
-                            ' whatever sRazborFlash makes of the buffer.
+                            ' An exception from parsing shows that the data is not loaded; phase
+                            ' 55 follows whatever sRazborFlash makes of the buffer.
                             sRazborFlash(bufferFlash)
                         Catch ex As Exception
-
+                            If tsmRus.Checked = True Then tsslbLoadInd.Text = "Ошибка! Данные не загружены!"
+                            If tsmEng.Checked = True Then tsslbLoadInd.Text = "Error! Data is not loaded!"
                         End Try
                     Else
                         iPage = 4096 + iKolTab * 2048
@@ -364,7 +365,9 @@ Partial Public Class BriraVel
                 End If
                 ' bufferRX(0) counts the bytes received so far, and the bytes themselves are
                 ' stored from index 1. So bufferRX(bufferRX(0)) is the latest byte. A reply is
-                ' only judged once iKolBaitRX bytes have arrived.
+                ' only judged once iKolBaitRX bytes have arrived. Bytes that matched no reply
+                ' are dropped before the count, a byte, could pass 255.
+                If bufferRX(0) > 255 - 32 Then bufferRX(0) = 0
                 bufferRX(0) += SerialPort1.Read(bufferRX, bufferRX(0) + 1, 32)
                 If iKolBaitRX > bufferRX(0) Then
                     Exit Sub

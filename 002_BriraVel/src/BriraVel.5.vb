@@ -431,7 +431,7 @@ nextTab:
         Dim strPathToFile As String = SaveFileDialog1.FileName
         SaveFileDialog1.ShowDialog()
         ' Cancel leaves FileName at the suggested value, so this comparison detects cancel.
-        ' Accepting the suggested name unchanged also ends here.
+        ' Accepting the suggested name returns it with its folder and extension, which differs.
         If (SaveFileDialog1.FileName <> "") And (SaveFileDialog1.FileName <> strPathToFile) Then strPathToFile = SaveFileDialog1.FileName Else Exit Sub
         Try
             ' Writes bufferFlash, overwriting any existing file.

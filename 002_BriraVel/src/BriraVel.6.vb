@@ -420,25 +420,27 @@ Partial Public Class BriraVel
 
         Try
             ' Code page 1251 must match the loader, or Cyrillic text in cells will not round-trip.
-            Dim swSaveCalnedFile As New System.IO.StreamWriter(NameSaveTarrFile, False, System.Text.Encoding.GetEncoding(1251))
+            Using swSaveCalnedFile As New System.IO.StreamWriter(NameSaveTarrFile, False, System.Text.Encoding.GetEncoding(1251))
 
-            ' Commits a cell still being edited in the grid so its value is written too.
-            DataGridView1.EndEdit()
+                ' Commits a cell still being edited in the grid so its value is written too.
+                DataGridView1.EndEdit()
 
-            For i = 0 To 11
-                For y = 0 To DTDate(i).Rows.Count - 1
-                    'Записываем строки
-                    swSaveCalnedFile.Write(DTDate(i).Rows(y)(0).ToString & " ")
-                    swSaveCalnedFile.Write(DTDate(i).Rows(y)(1).ToString & " ")
-                    swSaveCalnedFile.Write(DTDate(i).Rows(y)(2).ToString & vbCrLf)
+                For i = 0 To 11
+                    For y = 0 To DTDate(i).Rows.Count - 1
+                        'Записываем строки
+                        swSaveCalnedFile.Write(DTDate(i).Rows(y)(0).ToString & " ")
+                        swSaveCalnedFile.Write(DTDate(i).Rows(y)(1).ToString & " ")
+                        swSaveCalnedFile.Write(DTDate(i).Rows(y)(2).ToString & vbCrLf)
+                    Next
+                    ' This blank line is the separator the loader splits tables on. An empty
+                    ' table is written as just this line and loads back empty. A row whose cells
+                    ' are all empty is still written as two spaces, so it is not taken for a
+                    ' separator.
+                    swSaveCalnedFile.Write(vbCrLf)
                 Next
-                ' This blank line is the separator the loader splits tables on. An empty table is
-                ' written as just this line and loads back empty. A row whose cells are all empty
-                ' is still written as two spaces, so it is not taken for a separator.
-                swSaveCalnedFile.Write(vbCrLf)
-            Next
 
-            swSaveCalnedFile.Close()
+                swSaveCalnedFile.Close()
+            End Using
             If tsmRus.Checked Then tsslbLoadInd.Text = "Данные сохранены"
             If tsmEng.Checked Then tsslbLoadInd.Text = " Data is saved"
         Catch ex As Exception
@@ -463,8 +465,10 @@ Partial Public Class BriraVel
         'Если диалоговое окно открылось успешно и выбран файл, то считываем его имя
         If OpenFileDialog1.FileName > "" Then NameReadCalnedFile = OpenFileDialog1.FileName Else Exit Sub
 
+        ' Declared outside the Try so that a failed read still closes the file.
+        Dim srReadCalnedFile As System.IO.StreamReader = Nothing
         Try
-            Dim srReadCalnedFile As New System.IO.StreamReader(NameReadCalnedFile, System.Text.Encoding.GetEncoding(1251))
+            srReadCalnedFile = New System.IO.StreamReader(NameReadCalnedFile, System.Text.Encoding.GetEncoding(1251))
             Dim strReadCalnedFile As String
             Dim y As Integer
 
@@ -511,6 +515,7 @@ Partial Public Class BriraVel
                 End If
             Next
         Catch ex As Exception
+            If srReadCalnedFile IsNot Nothing Then srReadCalnedFile.Close()
             If tsmRus.Checked Then tsslbLoadInd.Text = "Ошибка! Данные не загружены!"
             If tsmEng.Checked Then tsslbLoadInd.Text = "Error! Data is not loaded!"
         End Try
