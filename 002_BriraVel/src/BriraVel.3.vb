@@ -152,7 +152,6 @@ Partial Public Class BriraVel
                         tsslbLoadInd.Text = "Memory Erasing"
                     End If
                 Else
-                    u32Password = u32Password
                     sDostupDOUT(5)
                     If tsmRus.Checked = True Then
                         tsslbLoadInd.Text = "Запрос доступа"

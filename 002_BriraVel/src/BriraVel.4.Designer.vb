@@ -10,5 +10,5 @@ Partial Class BriraVel
     Friend WithEvents Line3 As Steema.TeeChart.Styles.Line
     Friend WithEvents Line2 As Steema.TeeChart.Styles.Line
     Friend WithEvents Line4 As Steema.TeeChart.Styles.Line
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnExcelLog As System.Windows.Forms.Button
 End Class

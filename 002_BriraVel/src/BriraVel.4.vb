@@ -48,9 +48,6 @@ Partial Public Class BriraVel
             cbPodtyashka.Checked = False
         End If
 
-        If (bufferFlash(2144) = 255) And (bufferFlash(2145) = 255) Then
-        End If
-
         a(0) = bufferFlash(2092)
         a(1) = bufferFlash(2093)
         a(2) = bufferFlash(2094)
@@ -329,7 +326,7 @@ Partial Public Class BriraVel
     ''' <summary>
     ''' The timers are stopped before the port closes so that no tick runs against a closed port.
     ''' </summary>
-    Private Sub fCYTATECConfigurator_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub BriraVel_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Timer1.Enabled = False
         Timer2.Enabled = False
         SerialPort1.Close()
@@ -360,7 +357,7 @@ Partial Public Class BriraVel
         End Try
     End Sub
 
-    Private Sub fCYTATECConfigurator_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BriraVel_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Mono saves a setting still at its default as an empty value; assigned once, each setting
         ' is saved with its value.
         My.Settings.ComPort = My.Settings.ComPort
@@ -809,8 +806,7 @@ Partial Public Class BriraVel
         Dim portNumber As String = ""
         Dim ourInputBox As String = ""
 
-        Dim port As String() = ports
-        For Each portNumber In port
+        For Each portNumber In ports
             ourInputBox = ourInputBox + (portNumber) + " "
         Next
 

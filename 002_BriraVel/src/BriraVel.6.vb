@@ -10,37 +10,6 @@ Imports System.IO.File
 Partial Public Class BriraVel
     Inherits System.Windows.Forms.Form
 
-#Region "Переменные пользователя"
-#Region "Переменные Файла сохранения тарировки"
-#End Region
-#Region "Фаза протокола"
-#End Region
-#Region "Страница"
-#End Region
-#Region "Массив для хранения полученных данных в байтах"
-#End Region
-#Region "Контрольный счетчик адреса"
-#End Region
-
-#End Region
-
-
-#Region "ПЕРЕМЕННЫЕ МОДУЛЯ"
-
-#Region "Открытие / закрытие СОМ порта СОМ"
-#End Region
-
-#Region "iSelTable"
-#End Region
-
-#End Region
-
-#Region "Управляющие элементы"
-
-    'Является обязательной для конструктора форм Windows Forms
-
-#End Region
-
 #Region "Кнопка перчитать параметры конфигурации"
     Private Sub btnReload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReload.Click
         ' Every reread path resets iFaza to 10, iPage to &H186A0 (100000) and iKontrolAdresa to 0
@@ -59,7 +28,7 @@ Partial Public Class BriraVel
 #End Region
 
 #Region "Записать канал в формат Excel"
-    Private Sub btnExcelLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub btnExcelLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExcelLog.Click
         
     End Sub
 #End Region

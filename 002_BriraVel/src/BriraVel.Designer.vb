@@ -116,7 +116,7 @@ Partial Class BriraVel
         Me.ProgressBar1 = New System.Windows.Forms.ProgressBar()
         Me.btnUpdate = New System.Windows.Forms.Button()
         Me.TabPage5 = New System.Windows.Forms.TabPage()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.btnExcelLog = New System.Windows.Forms.Button()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
@@ -1301,7 +1301,7 @@ Partial Class BriraVel
         '
         'TabPage5
         '
-        Me.TabPage5.Controls.Add(Me.Button1)
+        Me.TabPage5.Controls.Add(Me.btnExcelLog)
         Me.TabPage5.Controls.Add(Me.Label3)
         Me.TabPage5.Controls.Add(Me.Label2)
         Me.TabPage5.Controls.Add(Me.Label1)
@@ -1318,14 +1318,14 @@ Partial Class BriraVel
         Me.TabPage5.Text = "Текущее состояние"
         Me.TabPage5.UseVisualStyleBackColor = True
         '
-        'Button1
+        'btnExcelLog
         '
-        Me.Button1.Location = New System.Drawing.Point(295, 201)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(75, 42)
-        Me.Button1.TabIndex = 36
-        Me.Button1.Text = "Log Excel"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btnExcelLog.Location = New System.Drawing.Point(295, 201)
+        Me.btnExcelLog.Name = "btnExcelLog"
+        Me.btnExcelLog.Size = New System.Drawing.Size(75, 42)
+        Me.btnExcelLog.TabIndex = 36
+        Me.btnExcelLog.Text = "Log Excel"
+        Me.btnExcelLog.UseVisualStyleBackColor = True
         '
         'Label3
         '
