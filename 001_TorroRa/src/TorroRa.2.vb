@@ -26,18 +26,18 @@ Partial Public Class TorroRa
         If (bufferRXWork(2) = 128) Then
             ' The serial number is 24-bit little-endian in bytes 6 to 8, byte 6 least significant.
             ' Example: 39 30 00 hex gives 12345, shown in tbSerNom as 012345.
-            ui32 = CUInt(bufferRXWork(8))
+            ui32 = bufferRXWork(8)
             ui32 = ui32 << 8
-            ui32 = ui32 + CUInt(bufferRXWork(7))
+            ui32 = ui32 + bufferRXWork(7)
             ui32 = ui32 << 8
-            ui32 = ui32 + CUInt(bufferRXWork(6))
+            ui32 = ui32 + bufferRXWork(6)
             u32SerNom = ui32
             ' The version bytes are 10 for hardware, 11 for protocol, 12 for firmware and 13 for
             ' configuration.
-            iVerHard = CInt(bufferRXWork(10))
-            iVerProtokol = CInt(bufferRXWork(11))
-            iVerFirmWare = CInt(bufferRXWork(12))
-            iVerConfig = CInt(bufferRXWork(13))
+            iVerHard = bufferRXWork(10)
+            iVerProtokol = bufferRXWork(11)
+            iVerFirmWare = bufferRXWork(12)
+            iVerConfig = bufferRXWork(13)
 
             ' Both timers are stopped before any of the modal warnings can appear. They are
             ' restarted only in the four supported-model branches, so an unsupported model leaves
@@ -320,14 +320,14 @@ Partial Public Class TorroRa
             ' Nothing is copied unless the whole chunk fits both in bufferFlash and inside the
             ' received frame. A rejected chunk leaves bufferFlash untouched and iKolFF at 0. The
             ' byte count comes from byte 5, and the data starts at byte 6.
-            If (d >= 0 And d + CInt(bufferRXWork(5)) <= bufferFlash.Length And 6 + CInt(bufferRXWork(5)) <= bufferRXWork.Length) Then
+            If (d >= 0 And d + bufferRXWork(5) <= bufferFlash.Length And 6 + bufferRXWork(5) <= bufferRXWork.Length) Then
                 ' Byte 5 is the byte count. With 0 the loop runs no times, and the maximum of 255
                 ' still fits the Short counter.
                 For i = 0 To bufferRXWork(5) - 1
                     bufferFlash(Convert.ToInt32(d + i)) = bufferRXWork(6 + i)
                     ' This counts the 255 bytes of this chunk only, since iKolFF is cleared above
                     ' on every 144 reply.
-                    If (bufferFlash(Convert.ToInt32(d + i)) = CByte(255)) Then iKolFF += 1
+                    If (bufferFlash(Convert.ToInt32(d + i)) = 255) Then iKolFF += 1
                 Next
             End If
         End If

@@ -254,9 +254,7 @@ Partial Public Class TorroRa
             cbPasivSummator.Checked = False
         End If
 
-        ' Despite its name, this is the per-record multiplier of the translation table, not a
-        ' date.
-        Dim bufDate As Single
+        Dim fCurKoeff As Single
         ''------------------------------------------------------
         'Таблица перевода
         DTKoef.Clear()
@@ -268,7 +266,7 @@ Partial Public Class TorroRa
             bufTmp(2) = bufferFlash(fadr + 6)
             bufTmp(1) = bufferFlash(fadr + 5)
             bufTmp(0) = bufferFlash(fadr + 4)
-            bufDate = BitConverter.ToSingle(bufTmp, 0)
+            fCurKoeff = BitConverter.ToSingle(bufTmp, 0)
 
             bufTmp(3) = bufferFlash(fadr + 3)
             bufTmp(2) = bufferFlash(fadr + 2)
@@ -278,12 +276,12 @@ Partial Public Class TorroRa
             DTKoef.Rows(DTKoef.Rows.Count - 1).Item(0) = DTKoef.Rows.Count.ToString
 
             DTKoef.Rows(DTKoef.Rows.Count - 1).Item(1) = BitConverter.ToSingle(bufTmp, 0)
-            DTKoef.Rows(DTKoef.Rows.Count - 1).Item(2) = bufDate
+            DTKoef.Rows(DTKoef.Rows.Count - 1).Item(2) = fCurKoeff
             ' A multiplier of exactly 1000000 marks the end of the table. It can be compared
             ' exactly because 1e6 is representable as a Single. The end record is still added to
             ' DTKoef before the loop exits. Without an end record the loop stops at 0x1800, after
             ' 256 records, so the buffer must hold at least 6144 bytes.
-            If (bufDate = 1000000) Then
+            If (fCurKoeff = 1000000) Then
                 ' psKalibrovka is called only when more than two intervals were read and the menu
                 ' item was checked. The item is unchecked before the call.
                 If (DTDate.Rows.Count > 2 And tsmKalibrovka.Checked = True) Then
@@ -300,7 +298,7 @@ Partial Public Class TorroRa
                     ' Each interval is (this value - previous value) * this record's multiplier,
                     ' for example (15 - 10) * 2 = 10. The first record has no predecessor, so
                     ' DTDate always has one row fewer than the points read before the end record.
-                    DTDate.Rows(DTDate.Rows.Count - 1).Item(2) = (DTKoef.Rows(DTKoef.Rows.Count - 1).Item(1) - DTKoef.Rows(DTKoef.Rows.Count - 2).Item(1)) * bufDate
+                    DTDate.Rows(DTDate.Rows.Count - 1).Item(2) = (DTKoef.Rows(DTKoef.Rows.Count - 1).Item(1) - DTKoef.Rows(DTKoef.Rows.Count - 2).Item(1)) * fCurKoeff
                 End If
             End If
             fadr += 8
@@ -308,48 +306,48 @@ Partial Public Class TorroRa
 
         '----------------------------------------------------------------
         'Ошибки
-        Dim acshixvesh As UInt32
-        acshixvesh = 0
+        Dim uiFlagAdress As UInt32
+        uiFlagAdress = 0
         For i = 0 To 5 - 1
             ' The low nibble of the flag byte in each 12-byte group (3096 + 12*i) is packed into a
             ' 20-bit mask, and group i fills bits 4*i..4*i+3.
-            acshixvesh = acshixvesh Or (bufferFlash(3096 + i * 12) And &HF) << (i * 4)
+            uiFlagAdress = uiFlagAdress Or (bufferFlash(3096 + i * 12) And &HF) << (i * 4)
         Next
 
-        Dim ccco As Object
-        Dim cbo As ComboBox
+        Dim ctrlTruck As Object
+        Dim cobTruck As ComboBox
 
-        For Each ccco In gbTruckTenzo.Controls
-            If TypeOf ccco Is ComboBox Then
-                cbo = CType(ccco, ComboBox)
+        For Each ctrlTruck In gbTruckTenzo.Controls
+            If TypeOf ctrlTruck Is ComboBox Then
+                cobTruck = CType(ctrlTruck, ComboBox)
                 ' A ComboBox's TabIndex selects both its mask bit and its code byte. For example,
                 ' TabIndex 6 tests bit &H4 of byte 3108 and shows byte 3104 + 12 + 2 = 3118. Codes
                 ' whose flag bit is clear show "00".
-                If acshixvesh And (1 << cbo.TabIndex) Then
-                    cbo.Text = bufferFlash(3104 + 12 * (ccco.TabIndex \ 4) + (ccco.TabIndex Mod 4)).ToString("X2")
+                If uiFlagAdress And (1 << cobTruck.TabIndex) Then
+                    cobTruck.Text = bufferFlash(3104 + 12 * (ctrlTruck.TabIndex \ 4) + (ctrlTruck.TabIndex Mod 4)).ToString("X2")
                 Else
-                    cbo.Text = "00"
+                    cobTruck.Text = "00"
                 End If
             End If
         Next
 
-        acshixvesh = 0
+        uiFlagAdress = 0
         For i = 0 To 5 - 1
-            acshixvesh = acshixvesh Or (bufferFlash(3164 + i * 12) And &HF) << (i * 4)
+            uiFlagAdress = uiFlagAdress Or (bufferFlash(3164 + i * 12) And &HF) << (i * 4)
         Next
 
-        Dim cccc As Object
-        Dim cbbo As ComboBox
+        Dim ctrlTrailer As Object
+        Dim cobTrailer As ComboBox
 
-        For Each cccc In gbTrailerTenzo.Controls
-            If TypeOf cccc Is ComboBox Then
-                cbbo = CType(cccc, ComboBox)
-                If acshixvesh And (1 << cbbo.TabIndex) Then
+        For Each ctrlTrailer In gbTrailerTenzo.Controls
+            If TypeOf ctrlTrailer Is ComboBox Then
+                cobTrailer = CType(ctrlTrailer, ComboBox)
+                If uiFlagAdress And (1 << cobTrailer.TabIndex) Then
                     ' This uses the same layout as the truck group, shifted to flags at 3164 and
                     ' codes at 3172.
-                    cbbo.Text = bufferFlash(3172 + 12 * (cccc.TabIndex \ 4) + (cccc.TabIndex Mod 4)).ToString("X2")
+                    cobTrailer.Text = bufferFlash(3172 + 12 * (ctrlTrailer.TabIndex \ 4) + (ctrlTrailer.TabIndex Mod 4)).ToString("X2")
                 Else
-                    cbbo.Text = "00"
+                    cobTrailer.Text = "00"
                 End If
             End If
         Next
@@ -369,16 +367,16 @@ Partial Public Class TorroRa
 
         '----------------------------------------------------------------
         'Основные настройки протокола ДЛО
-        Dim ccccc As Object
-        Dim ccbbo As ComboBox
+        Dim ctrlLLS As Object
+        Dim cobLLS As ComboBox
 
-        For Each ccccc In gbSettingsLLSProtocol.Controls
-            If TypeOf ccccc Is ComboBox Then
-                ccbbo = CType(ccccc, ComboBox)
+        For Each ctrlLLS In gbSettingsLLSProtocol.Controls
+            If TypeOf ctrlLLS Is ComboBox Then
+                cobLLS = CType(ctrlLLS, ComboBox)
                 ' TabIndex is the byte offset from 2304, and the value is shown in decimal. Bytes
                 ' from 2316 onward belong to the UInt32 period, so an index of 12 or more would
                 ' show one of its bytes.
-                ccbbo.Text = bufferFlash(2304 + ccbbo.TabIndex)
+                cobLLS.Text = bufferFlash(2304 + cobLLS.TabIndex)
             End If
         Next
 
@@ -655,7 +653,7 @@ Partial Public Class TorroRa
             '----------------------------------------------------
         Next
 
-        Dim bufDate As Single
+        Dim fCurKoeff As Single
         ''------------------------------------------------------
         'Таблица перевода
         Dim fadr As Integer
@@ -668,7 +666,7 @@ Partial Public Class TorroRa
             bufTmp(2) = bufferFlash(fadr + 6)
             bufTmp(1) = bufferFlash(fadr + 5)
             bufTmp(0) = bufferFlash(fadr + 4)
-            bufDate = BitConverter.ToSingle(bufTmp, 0)
+            fCurKoeff = BitConverter.ToSingle(bufTmp, 0)
 
             bufTmp(3) = bufferFlash(fadr + 3)
             bufTmp(2) = bufferFlash(fadr + 2)
@@ -677,8 +675,8 @@ Partial Public Class TorroRa
             DTKoef.Rows.Add()
             DTKoef.Rows(DTKoef.Rows.Count - 1).Item(0) = DTKoef.Rows.Count.ToString
             DTKoef.Rows(DTKoef.Rows.Count - 1).Item(1) = BitConverter.ToSingle(bufTmp, 0)
-            DTKoef.Rows(DTKoef.Rows.Count - 1).Item(2) = bufDate
-            If (bufDate = 1000000) Then
+            DTKoef.Rows(DTKoef.Rows.Count - 1).Item(2) = fCurKoeff
+            If (fCurKoeff = 1000000) Then
                 If (DTDate.Rows.Count > 2 And tsmKalibrovka.Checked = True) Then
                     tsmKalibrovka.Checked = False
                     psKalibrovka()
@@ -690,7 +688,7 @@ Partial Public Class TorroRa
                     DTDate.Rows.Add()
                     DTDate.Rows(DTDate.Rows.Count - 1).Item(0) = DTDate.Rows.Count.ToString
                     DTDate.Rows(DTDate.Rows.Count - 1).Item(1) = BitConverter.ToSingle(bufTmp, 0)
-                    DTDate.Rows(DTDate.Rows.Count - 1).Item(2) = (DTKoef.Rows(DTKoef.Rows.Count - 1).Item(1) - DTKoef.Rows(DTKoef.Rows.Count - 2).Item(1)) * bufDate
+                    DTDate.Rows(DTDate.Rows.Count - 1).Item(2) = (DTKoef.Rows(DTKoef.Rows.Count - 1).Item(1) - DTKoef.Rows(DTKoef.Rows.Count - 2).Item(1)) * fCurKoeff
                 End If
             End If
             fadr += 8

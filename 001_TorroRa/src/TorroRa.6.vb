@@ -425,7 +425,7 @@ Partial Public Class TorroRa
     ''' Writer for CAN and RS H2.0 devices: builds bufferFlashFile in the layout that
     ''' sRazborFlashRS_CAN reads, at the same indexes, then starts table calculation.
     ''' </summary>
-    Private Sub psKofigCAN()
+    Private Sub psKonfigCAN()
         Dim i As Integer
         Dim iAdr As Integer
         Dim bAdr As Byte

@@ -19,10 +19,10 @@ Partial Public Class TorroRa
         ' The date goes in as day, month, then the year split low byte first across 1798 and 1799.
         ' This happens before the table checks, so a rejected table still leaves the new date in
         ' bufferFlashFile.
-        bufferFlashFile(1796) = CByte(tekDate.Day)
-        bufferFlashFile(1797) = CByte(tekDate.Month)
-        bufferFlashFile(1798) = CByte(tekDate.Year Mod 256)
-        bufferFlashFile(1799) = CByte((tekDate.Year >> 8) Mod 256)
+        bufferFlashFile(1796) = tekDate.Day
+        bufferFlashFile(1797) = tekDate.Month
+        bufferFlashFile(1798) = tekDate.Year Mod 256
+        bufferFlashFile(1799) = (tekDate.Year >> 8) Mod 256
 
         ''''''''''''Входные проверки таблицы тарировки
         Try
@@ -141,7 +141,7 @@ Partial Public Class TorroRa
             Next
 
             '''''''''''предварительный расчет суммарного объема в баке и запись его в обратном порядке в буфер для последующей передачи в датчик
-            fCurKoeff = CType(Summ, Single)
+            fCurKoeff = Summ
             buff = BitConverter.GetBytes(fCurKoeff)
             bufferFlashFile(1108) = buff(0)
             bufferFlashFile(1109) = buff(1)

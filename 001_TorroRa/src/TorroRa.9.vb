@@ -69,7 +69,7 @@ Partial Public Class TorroRa
 
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles cbPodtagkaKline.CheckedChanged
+    Private Sub cbPodtagkaKline_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles cbPodtagkaKline.CheckedChanged
 
     End Sub
 
@@ -122,13 +122,13 @@ Partial Public Class TorroRa
     End Sub
 
     Private Sub btnSaveData_Click(sender As System.Object, e As System.EventArgs) Handles btnSaveData.Click
-        ' Dispatch by device. Type 3, or type 2 with iVerHard of 10 or more, goes to psKofigCAN.
+        ' Dispatch by device. Type 3, or type 2 with iVerHard of 10 or more, goes to psKonfigCAN.
         ' Type 1, or type 2 below 10, goes to psKonfigKalibrTarir. Any other iTipPribora, for
         ' example 0, does nothing. VB's And binds tighter than Or, so the parentheses only make
         ' the grouping visible. All six save handlers carry this same test and must be changed
         ' together.
         If iTipPribora = 3 Or (iTipPribora = 2 And iVerHard >= 10) Then
-            psKofigCAN()
+            psKonfigCAN()
         ElseIf iTipPribora = 1 Or (iTipPribora = 2 And iVerHard < 10) Then
             psKonfigKalibrTarir()
         End If
@@ -137,7 +137,7 @@ Partial Public Class TorroRa
 
     Private Sub btnSaveDataImp_Click(sender As System.Object, e As System.EventArgs) Handles btnSaveDataImp.Click
         If (iTipPribora = 2 And iVerHard >= 10) Or iTipPribora = 3 Then
-            psKofigCAN()
+            psKonfigCAN()
         ElseIf iTipPribora = 1 Or (iTipPribora = 2 And iVerHard < 10) Then
             psKonfigKalibrTarir()
         End If
@@ -145,7 +145,7 @@ Partial Public Class TorroRa
 
     Private Sub btnKalibrTarir_Click(sender As System.Object, e As System.EventArgs) Handles btnKalibrTarir.Click
         If (iTipPribora = 2 And iVerHard >= 10) Or iTipPribora = 3 Then
-            psKofigCAN()
+            psKonfigCAN()
         ElseIf iTipPribora = 1 Or (iTipPribora = 2 And iVerHard < 10) Then
             psKonfigKalibrTarir()
         End If
@@ -153,7 +153,7 @@ Partial Public Class TorroRa
 
     Private Sub btnKonfig1_Click(sender As System.Object, e As System.EventArgs) Handles btnKonfig1.Click
         If (iTipPribora = 2 And iVerHard >= 10) Or iTipPribora = 3 Then
-            psKofigCAN()
+            psKonfigCAN()
         ElseIf iTipPribora = 1 Or (iTipPribora = 2 And iVerHard < 10) Then
             psKonfigKalibrTarir()
         End If
@@ -161,7 +161,7 @@ Partial Public Class TorroRa
 
     Private Sub btnSaveDataTenzo_Click(sender As System.Object, e As System.EventArgs) Handles btnSaveDataTenzo.Click
         If (iTipPribora = 2 And iVerHard >= 10) Or iTipPribora = 3 Then
-            psKofigCAN()
+            psKonfigCAN()
         ElseIf iTipPribora = 1 Or (iTipPribora = 2 And iVerHard < 10) Then
             psKonfigKalibrTarir()
         End If
@@ -169,7 +169,7 @@ Partial Public Class TorroRa
 
     Private Sub btnSaveDataDif_Click(sender As System.Object, e As System.EventArgs) Handles btnSaveDataDif.Click
         If (iTipPribora = 2 And iVerHard >= 10) Or iTipPribora = 3 Then
-            psKofigCAN()
+            psKonfigCAN()
         ElseIf iTipPribora = 1 Or (iTipPribora = 2 And iVerHard < 10) Then
             psKonfigKalibrTarir()
         End If
@@ -177,7 +177,7 @@ Partial Public Class TorroRa
 
     Private Sub btnSaveDataWeight_Click(sender As System.Object, e As System.EventArgs) Handles btnSaveDataWeight.Click
         If (iTipPribora = 2 And iVerHard >= 10) Or iTipPribora = 3 Then
-            psKofigCAN()
+            psKonfigCAN()
         ElseIf iTipPribora = 1 Or (iTipPribora = 2 And iVerHard < 10) Then
             psKonfigKalibrTarir()
         End If
