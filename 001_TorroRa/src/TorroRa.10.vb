@@ -95,17 +95,17 @@ Partial Public Class TorroRa
 
             '*** Обновляем графики ***	
             If tsmRus.Checked = True Then
-                ' Columns 1 and 2 must exist in DTDate. Column 0 is never renamed. A new name must
+                ' Columns 1 and 2 must exist in DTData. Column 0 is never renamed. A new name must
                 ' not match another column's name, or DataTable throws DuplicateNameException.
-                DTDate.Columns(1).ColumnName = "Частота, Гц"
-                DTDate.Columns(2).ColumnName = "Объем, л"
+                DTData.Columns(1).ColumnName = "Частота, Гц"
+                DTData.Columns(2).ColumnName = "Объем, л"
 
             End If
             ' If both menu items are checked, the English names win because this runs second. If
             ' neither is checked, the previous mode's names stay.
             If tsmEng.Checked = True Then
-                DTDate.Columns(1).ColumnName = "Frequency, Hz"
-                DTDate.Columns(2).ColumnName = "Volume, l"
+                DTData.Columns(1).ColumnName = "Frequency, Hz"
+                DTData.Columns(2).ColumnName = "Volume, l"
 
             End If
             '******
@@ -330,13 +330,13 @@ Partial Public Class TorroRa
 
                 '*** Обновляем графики ***	
                 If tsmRus.Checked = True Then
-                    DTDate.Columns(1).ColumnName = "Напряжение, В"
-                    DTDate.Columns(2).ColumnName = "Объем, л"
+                    DTData.Columns(1).ColumnName = "Напряжение, В"
+                    DTData.Columns(2).ColumnName = "Объем, л"
 
                 End If
                 If tsmEng.Checked = True Then
-                    DTDate.Columns(1).ColumnName = "Voltage, V"
-                    DTDate.Columns(2).ColumnName = "Volume, l"
+                    DTData.Columns(1).ColumnName = "Voltage, V"
+                    DTData.Columns(2).ColumnName = "Volume, l"
 
                 End If
                 '******
@@ -378,13 +378,13 @@ Partial Public Class TorroRa
                 If tsmRus.Checked = True Then
                     ' Only this branch (iTipPribora = 2 with iVerHard below 10) labels the input
                     ' in millivolts. The other analog branches use volts.
-                    DTDate.Columns(1).ColumnName = "Напряжение, мВ"
-                    DTDate.Columns(2).ColumnName = "Объем, л"
+                    DTData.Columns(1).ColumnName = "Напряжение, мВ"
+                    DTData.Columns(2).ColumnName = "Объем, л"
 
                 End If
                 If tsmEng.Checked = True Then
-                    DTDate.Columns(1).ColumnName = "Voltage, mV"
-                    DTDate.Columns(2).ColumnName = "Volume, l"
+                    DTData.Columns(1).ColumnName = "Voltage, mV"
+                    DTData.Columns(2).ColumnName = "Volume, l"
 
                 End If
                 '******
@@ -416,13 +416,13 @@ Partial Public Class TorroRa
 
                 '*** Обновляем графики ***	
                 If tsmRus.Checked = True Then
-                    DTDate.Columns(1).ColumnName = "Напряжение, В"
-                    DTDate.Columns(2).ColumnName = "Объем, л"
+                    DTData.Columns(1).ColumnName = "Напряжение, В"
+                    DTData.Columns(2).ColumnName = "Объем, л"
 
                 End If
                 If tsmEng.Checked = True Then
-                    DTDate.Columns(1).ColumnName = "Voltage, V"
-                    DTDate.Columns(2).ColumnName = "Volume, l"
+                    DTData.Columns(1).ColumnName = "Voltage, V"
+                    DTData.Columns(2).ColumnName = "Volume, l"
 
                 End If
                 '******

@@ -234,7 +234,7 @@ Partial Public Class TorroRa
         '********* Таблица клиентской калибровки **********
         nTab = 2048
         DTKoef.Clear()
-        DTDate.Clear()
+        DTData.Clear()
 
         ' 8-byte records from 2048 up to 4095, at most 256 of them: +0 value Single, +4 factor
         ' Single. A factor of exactly 1000000 ends the table, and that record is still added to
@@ -260,22 +260,22 @@ Partial Public Class TorroRa
 
             ' More than two volume rows switch calibration mode off and redo the captions.
             If (fFloat1 = 1000000) Then
-                If (DTDate.Rows.Count > 2) And tsmKalibrovka.Checked Then
+                If (DTData.Rows.Count > 2) And tsmKalibrovka.Checked Then
                     tsmKalibrovka.Checked = False
                     psKalibrovka()
                 End If
                 Exit Sub
             End If
 
-            ' The first record has no predecessor, so DTDate starts at the second one. Volume =
+            ' The first record has no predecessor, so DTData starts at the second one. Volume =
             ' (value − previous value) × factor; for example, 250 after 100 with factor 0.2 gives
             ' 30.
             If (nTab > 2048) Then
-                DTDate.Rows.Add()
+                DTData.Rows.Add()
 
-                DTDate.Rows(DTDate.Rows.Count - 1).Item(0) = DTDate.Rows.Count.ToString
-                DTDate.Rows(DTDate.Rows.Count - 1).Item(1) = BitConverter.ToSingle(byarr, 0)
-                DTDate.Rows(DTDate.Rows.Count - 1).Item(2) = (DTKoef.Rows(DTKoef.Rows.Count - 1).Item(1) - DTKoef.Rows(DTKoef.Rows.Count - 2).Item(1)) * fFloat1
+                DTData.Rows(DTData.Rows.Count - 1).Item(0) = DTData.Rows.Count.ToString
+                DTData.Rows(DTData.Rows.Count - 1).Item(1) = BitConverter.ToSingle(byarr, 0)
+                DTData.Rows(DTData.Rows.Count - 1).Item(2) = (DTKoef.Rows(DTKoef.Rows.Count - 1).Item(1) - DTKoef.Rows(DTKoef.Rows.Count - 2).Item(1)) * fFloat1
             End If
             nTab += 8
 
@@ -352,20 +352,20 @@ Partial Public Class TorroRa
         DTKoef.Columns.Add("Otshet", Type.GetType("System.Decimal"))
         DTKoef.Columns.Add("Koeff", Type.GetType("System.Decimal"))
 
-        DTDate = New DataTable("MyDataTable")
-        DTDate.Columns.Add("№", Type.GetType("System.Int32"))
+        DTData = New DataTable("MyDataTable")
+        DTData.Columns.Add("№", Type.GetType("System.Int32"))
         If tsmRus.Checked Then
-            DTDate.Columns.Add("Значение", Type.GetType("System.Decimal"))
-            DTDate.Columns.Add("Объем, л", Type.GetType("System.Decimal"))
+            DTData.Columns.Add("Значение", Type.GetType("System.Decimal"))
+            DTData.Columns.Add("Объем, л", Type.GetType("System.Decimal"))
         End If
 
         If tsmEng.Checked Then
-            DTDate.Columns.Add("Value", Type.GetType("System.Decimal"))
-            DTDate.Columns.Add("Volume, l", Type.GetType("System.Decimal"))
+            DTData.Columns.Add("Value", Type.GetType("System.Decimal"))
+            DTData.Columns.Add("Volume, l", Type.GetType("System.Decimal"))
         End If
 
         'Заполнять таблицы после чтения!!!
-        DataGridView1.DataSource = DTDate
+        DataGridView1.DataSource = DTData
 
         DataGridView3.DataSource = DTSumm
         ' Inserted after binding so the combo sits at grid column 5, after the four value columns.

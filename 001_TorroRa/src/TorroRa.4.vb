@@ -258,7 +258,7 @@ Partial Public Class TorroRa
         ''------------------------------------------------------
         'Таблица перевода
         DTKoef.Clear()
-        DTDate.Clear()
+        DTData.Clear()
         Dim fadr As Integer
         fadr = &H1000
         While fadr < &H1800
@@ -284,21 +284,21 @@ Partial Public Class TorroRa
             If (fCurKoeff = 1000000) Then
                 ' psKalibrovka is called only when more than two intervals were read and the menu
                 ' item was checked. The item is unchecked before the call.
-                If (DTDate.Rows.Count > 2 And tsmKalibrovka.Checked = True) Then
+                If (DTData.Rows.Count > 2 And tsmKalibrovka.Checked = True) Then
                     tsmKalibrovka.Checked = False
                     psKalibrovka()
                 End If
                 Exit While
             Else
                 If (fadr > &H1000) Then
-                    DTDate.Rows.Add()
-                    DTDate.Rows(DTDate.Rows.Count - 1).Item(0) = DTDate.Rows.Count.ToString
+                    DTData.Rows.Add()
+                    DTData.Rows(DTData.Rows.Count - 1).Item(0) = DTData.Rows.Count.ToString
 
-                    DTDate.Rows(DTDate.Rows.Count - 1).Item(1) = BitConverter.ToSingle(bufTmp, 0)
+                    DTData.Rows(DTData.Rows.Count - 1).Item(1) = BitConverter.ToSingle(bufTmp, 0)
                     ' Each interval is (this value - previous value) * this record's multiplier,
                     ' for example (15 - 10) * 2 = 10. The first record has no predecessor, so
-                    ' DTDate always has one row fewer than the points read before the end record.
-                    DTDate.Rows(DTDate.Rows.Count - 1).Item(2) = (DTKoef.Rows(DTKoef.Rows.Count - 1).Item(1) - DTKoef.Rows(DTKoef.Rows.Count - 2).Item(1)) * fCurKoeff
+                    ' DTData always has one row fewer than the points read before the end record.
+                    DTData.Rows(DTData.Rows.Count - 1).Item(2) = (DTKoef.Rows(DTKoef.Rows.Count - 1).Item(1) - DTKoef.Rows(DTKoef.Rows.Count - 2).Item(1)) * fCurKoeff
                 End If
             End If
             fadr += 8
@@ -660,7 +660,7 @@ Partial Public Class TorroRa
         ' The F1 table occupies 0x800..0xFFF, so it holds at most 256 records.
         fadr = &H800
         DTKoef.Clear()
-        DTDate.Clear()
+        DTData.Clear()
         While fadr < &H1000
             bufTmp(3) = bufferFlash(fadr + 7)
             bufTmp(2) = bufferFlash(fadr + 6)
@@ -677,7 +677,7 @@ Partial Public Class TorroRa
             DTKoef.Rows(DTKoef.Rows.Count - 1).Item(1) = BitConverter.ToSingle(bufTmp, 0)
             DTKoef.Rows(DTKoef.Rows.Count - 1).Item(2) = fCurKoeff
             If (fCurKoeff = 1000000) Then
-                If (DTDate.Rows.Count > 2 And tsmKalibrovka.Checked = True) Then
+                If (DTData.Rows.Count > 2 And tsmKalibrovka.Checked = True) Then
                     tsmKalibrovka.Checked = False
                     psKalibrovka()
                 End If
@@ -685,10 +685,10 @@ Partial Public Class TorroRa
                 Exit While
             Else
                 If (fadr > &H800) Then
-                    DTDate.Rows.Add()
-                    DTDate.Rows(DTDate.Rows.Count - 1).Item(0) = DTDate.Rows.Count.ToString
-                    DTDate.Rows(DTDate.Rows.Count - 1).Item(1) = BitConverter.ToSingle(bufTmp, 0)
-                    DTDate.Rows(DTDate.Rows.Count - 1).Item(2) = (DTKoef.Rows(DTKoef.Rows.Count - 1).Item(1) - DTKoef.Rows(DTKoef.Rows.Count - 2).Item(1)) * fCurKoeff
+                    DTData.Rows.Add()
+                    DTData.Rows(DTData.Rows.Count - 1).Item(0) = DTData.Rows.Count.ToString
+                    DTData.Rows(DTData.Rows.Count - 1).Item(1) = BitConverter.ToSingle(bufTmp, 0)
+                    DTData.Rows(DTData.Rows.Count - 1).Item(2) = (DTKoef.Rows(DTKoef.Rows.Count - 1).Item(1) - DTKoef.Rows(DTKoef.Rows.Count - 2).Item(1)) * fCurKoeff
                 End If
             End If
             fadr += 8

@@ -3,31 +3,31 @@ Partial Public Class TorroRa
 
     Private Sub btnAddZapis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddZapis.Click
 
-        DTDate.Rows.Add()
+        DTData.Rows.Add()
         ' Column 0 holds the 1-based row number, taken from the count after the row is added.
-        DTDate.Rows(DTDate.Rows.Count - 1).Item(0) = DTDate.Rows.Count.ToString
+        DTData.Rows(DTData.Rows.Count - 1).Item(0) = DTData.Rows.Count.ToString
 
         Try
-            DTDate.Rows(DTDate.Rows.Count - 1).Item(1) = uiDetektorTar
+            DTData.Rows(DTData.Rows.Count - 1).Item(1) = uiDetektorTar
         Catch ex As Exception
-            DTDate.Rows(DTDate.Rows.Count - 1).Item(1) = 0
+            DTData.Rows(DTData.Rows.Count - 1).Item(1) = 0
         End Try
 
         ' Only the first record gets 0 in column 2. Later records start at 10.5.
-        If DTDate.Rows.Count > 1 Then
+        If DTData.Rows.Count > 1 Then
             Try
-                DTDate.Rows(DTDate.Rows.Count - 1).Item(2) = 10.5
+                DTData.Rows(DTData.Rows.Count - 1).Item(2) = 10.5
             Catch
-                DTDate.Rows(DTDate.Rows.Count - 1).Item(2) = 0
+                DTData.Rows(DTData.Rows.Count - 1).Item(2) = 0
             End Try
         Else
-            DTDate.Rows(DTDate.Rows.Count - 1).Item(2) = 0
+            DTData.Rows(DTData.Rows.Count - 1).Item(2) = 0
         End If
 
-        If DTDate.Rows.Count > 7 Then
+        If DTData.Rows.Count > 7 Then
             ' This keeps the last seven rows in view. For example, with 10 rows the first shown is
             ' index 3.
-            DataGridView1.FirstDisplayedScrollingRowIndex = DTDate.Rows.Count - 7
+            DataGridView1.FirstDisplayedScrollingRowIndex = DTData.Rows.Count - 7
         Else
             DataGridView1.FirstDisplayedScrollingRowIndex = 0
         End If
@@ -49,14 +49,14 @@ Partial Public Class TorroRa
         Try
             ' DRSelect.Index is used as the table index, so grid order has to match table order.
             ' With no current row, the exception is caught and nothing changes.
-            DTDate.Rows(DRSelect.Index).Delete()
+            DTData.Rows(DRSelect.Index).Delete()
 
             'пересчет номеров строк
             Dim i As Integer
-            For i = 0 To DTDate.Rows.Count - 1
+            For i = 0 To DTData.Rows.Count - 1
                 ' Numbers restart at 1 so that column 0 matches the row position, which
                 ' btnAddZapis_Click relies on when it numbers a new row with the row count.
-                DTDate.Rows(i).Item(0) = i + 1
+                DTData.Rows(i).Item(0) = i + 1
             Next
         Catch ex As Exception
 
@@ -74,7 +74,7 @@ Partial Public Class TorroRa
         If Dial = System.Windows.Forms.DialogResult.No Then Exit Sub
 
         ' After Clear, the next added row is numbered 1 and gets 0 in column 2.
-        DTDate.Clear()
+        DTData.Clear()
 
     End Sub
 

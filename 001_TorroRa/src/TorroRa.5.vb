@@ -23,7 +23,7 @@ Partial Public Class TorroRa
         If e.ListChangedType <> System.ComponentModel.ListChangedType.PropertyDescriptorChanged Then Exit Sub
         Dim iCounter As Integer
         For iCounter = 0 To 2
-            DataGridView1.Columns(iCounter).HeaderText = DTDate.Columns(iCounter).ColumnName
+            DataGridView1.Columns(iCounter).HeaderText = DTData.Columns(iCounter).ColumnName
         Next
         For iCounter = 0 To 4
             DataGridView3.Columns(iCounter).HeaderText = DTSumm.Columns(iCounter).ColumnName
@@ -93,15 +93,15 @@ Partial Public Class TorroRa
         DTKoef.Columns.Add("Otshet", Type.GetType("System.Decimal"))
         DTKoef.Columns.Add("Koeff", Type.GetType("System.Decimal"))
 
-        DTDate = New DataTable("MyDataTable")
-        DTDate.Columns.Add("№", Type.GetType("System.Int32"))
+        DTData = New DataTable("MyDataTable")
+        DTData.Columns.Add("№", Type.GetType("System.Int32"))
         If tsmRus.Checked = True Then
-            DTDate.Columns.Add("Значение", Type.GetType("System.Decimal"))
-            DTDate.Columns.Add("Объем, л", Type.GetType("System.Decimal"))
+            DTData.Columns.Add("Значение", Type.GetType("System.Decimal"))
+            DTData.Columns.Add("Объем, л", Type.GetType("System.Decimal"))
         End If
         If tsmEng.Checked = True Then
-            DTDate.Columns.Add("Value", Type.GetType("System.Decimal"))
-            DTDate.Columns.Add("Volume, l", Type.GetType("System.Decimal"))
+            DTData.Columns.Add("Value", Type.GetType("System.Decimal"))
+            DTData.Columns.Add("Volume, l", Type.GetType("System.Decimal"))
         End If
 
         ' Mono builds a bound grid's columns again when its handle is created, for a grid on a tab
@@ -109,9 +109,9 @@ Partial Public Class TorroRa
         ' given below; the handles are created before the grids are bound.
         Dim hGrid As IntPtr = DataGridView1.Handle
         hGrid = DataGridView3.Handle
-        DataGridView1.DataSource = DTDate
+        DataGridView1.DataSource = DTData
         DataGridView3.DataSource = DTSumm
-        AddHandler DTDate.DefaultView.ListChanged, AddressOf psZagolovki
+        AddHandler DTData.DefaultView.ListChanged, AddressOf psZagolovki
         AddHandler DTSumm.DefaultView.ListChanged, AddressOf psZagolovki
         ' Index 5 places the device type after the № column and the four value columns.
         DataGridView3.Columns.Insert(5, ComboBoxColumn)
@@ -673,29 +673,29 @@ Partial Public Class TorroRa
 
     Private Sub btnAddZapis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddZapis.Click
 
-        DTDate.Rows.Add()
-        DTDate.Rows(DTDate.Rows.Count - 1).Item(0) = DTDate.Rows.Count.ToString
+        DTData.Rows.Add()
+        DTData.Rows(DTData.Rows.Count - 1).Item(0) = DTData.Rows.Count.ToString
         Try
-            DTDate.Rows(DTDate.Rows.Count - 1).Item(1) = uiDetektorTar
+            DTData.Rows(DTData.Rows.Count - 1).Item(1) = uiDetektorTar
         Catch ex As Exception
 
-            DTDate.Rows(DTDate.Rows.Count - 1).Item(1) = 0
+            DTData.Rows(DTData.Rows.Count - 1).Item(1) = 0
         End Try
 
         ' The first row gets volume 0 and later rows start at 10.5.
-        If DTDate.Rows.Count > 1 Then
+        If DTData.Rows.Count > 1 Then
             Try
-                DTDate.Rows(DTDate.Rows.Count - 1).Item(2) = 10.5
+                DTData.Rows(DTData.Rows.Count - 1).Item(2) = 10.5
             Catch ex As Exception
 
-                DTDate.Rows(DTDate.Rows.Count - 1).Item(2) = 0
+                DTData.Rows(DTData.Rows.Count - 1).Item(2) = 0
             End Try
         Else
-            DTDate.Rows(DTDate.Rows.Count - 1).Item(2) = 0
+            DTData.Rows(DTData.Rows.Count - 1).Item(2) = 0
         End If
         ' Scrolls so the newest row stays in view with up to six rows above it.
-        If DTDate.Rows.Count > 7 Then
-            DataGridView1.FirstDisplayedScrollingRowIndex = DTDate.Rows.Count - 7
+        If DTData.Rows.Count > 7 Then
+            DataGridView1.FirstDisplayedScrollingRowIndex = DTData.Rows.Count - 7
         Else
 
             DataGridView1.FirstDisplayedScrollingRowIndex = 0
@@ -712,11 +712,11 @@ Partial Public Class TorroRa
 
         oCurRow = DataGridView1.CurrentRow ' действующая стока в котрую входить курсор   
         Try
-            DTDate.Rows(oCurRow.Index).Delete()
+            DTData.Rows(oCurRow.Index).Delete()
             ' Renumbers so № stays 1 to n after a row is removed. With no current row the
             ' exception is caught and nothing is deleted.
-            For iCounter = 0 To DTDate.Rows.Count - 1
-                DTDate.Rows(iCounter).Item(0) = iCounter + 1
+            For iCounter = 0 To DTData.Rows.Count - 1
+                DTData.Rows(iCounter).Item(0) = iCounter + 1
             Next
         Catch ex As Exception
 
@@ -728,7 +728,7 @@ Partial Public Class TorroRa
         If tsmRus.Checked = True Then oDialogResult = MessageBox.Show("Вы хотите удалить все записи?", "Внимание!", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
         If tsmEng.Checked = True Then oDialogResult = MessageBox.Show("You want to delete all Records?", "Attention!", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
         If oDialogResult = Windows.Forms.DialogResult.No Then Exit Sub
-        DTDate.Clear()
+        DTData.Clear()
     End Sub
 
 End Class

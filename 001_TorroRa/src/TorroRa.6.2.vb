@@ -6,7 +6,7 @@ Partial Public Class TorroRa
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Validates DTDate (column 1 is the detector value, column 2 the volume) and packs it into
+    ''' Validates DTData (column 1 is the detector value, column 2 the volume) and packs it into
     ''' bufferFlashFile along with the current date and the total volume. Errors appear only in a
     ''' message box; the caller gets no result.
     ''' </summary>
@@ -26,11 +26,11 @@ Partial Public Class TorroRa
         bufferFlashFile(1799) = CByte((DatePribora.Year >> 8) Mod 256)
 
         Try
-            ' Any cell still being edited is committed before DTDate is read.
+            ' Any cell still being edited is committed before DTData is read.
             DataGridView1.EndEdit()
             ' The first row is the empty-tank point and must hold volume 0. An empty table makes
             ' Rows(0) throw, which ends in the format-error message below.
-            If DTDate.Rows(0).Item(2) <> 0 Then
+            If DTData.Rows(0).Item(2) <> 0 Then
                 If tsmRus.Checked = True Then
                     MessageBox.Show("Данные таблицы тарировки ошибочны! Объем в первой строке должен быть равен 0. Значение детектора при пустом баке.", "Внимание!")
                     Return
@@ -44,8 +44,8 @@ Partial Public Class TorroRa
             ' Each row is compared with the next, so a one-row table passes without any iteration.
             ' Detector values must strictly rise and every later volume must be positive. This
             ' keeps the division below away from zero and negatives.
-            For i As Int32 = 0 To DTDate.Rows.Count - 2
-                If DTDate.Rows(i + 1).Item(2) <= 0 Then
+            For i As Int32 = 0 To DTData.Rows.Count - 2
+                If DTData.Rows(i + 1).Item(2) <= 0 Then
                     If tsmRus.Checked = True Then
                         MessageBox.Show("Данные таблицы тарировки ошибочны! Объем во второй и далее строках не должен быть равен 0 или отрицательный.", "Внимание!")
                         Return
@@ -55,7 +55,7 @@ Partial Public Class TorroRa
                         Return
                     End If
                 End If
-                If DTDate.Rows(i).Item(1) >= DTDate.Rows(i + 1).Item(1) Then
+                If DTData.Rows(i).Item(1) >= DTData.Rows(i + 1).Item(1) Then
                     If tsmRus.Checked = True Then
                         MessageBox.Show("Данные таблицы тарировки ошибочны! Предыдущее значение детектора не может быть больше либо равно следующему.", "Внимание!")
                         Return
@@ -89,7 +89,7 @@ Partial Public Class TorroRa
             DTKoefFile.Rows.Add()
             ' The opening row sits 1% below the first detector value with ratio 0, so 100 gives
             ' 99. The row after it repeats the first value itself.
-            fVremen = (DTDate.Rows(0).Item(1) * 0.99)
+            fVremen = (DTData.Rows(0).Item(1) * 0.99)
             ' Column 0 holds the 1-based row number, taken from the row count right after Add.
             DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(0) = DTKoefFile.Rows.Count
             DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(1) = fVremen
@@ -97,17 +97,17 @@ Partial Public Class TorroRa
 
 
             DTKoefFile.Rows.Add()
-            fVremen = DTDate.Rows(0).Item(1)
+            fVremen = DTData.Rows(0).Item(1)
             DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(0) = DTKoefFile.Rows.Count
             DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(1) = fVremen
             DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(2) = 0.0
 
-            For i As Int32 = 1 To DTDate.Rows.Count - 1
+            For i As Int32 = 1 To DTData.Rows.Count - 1
 
                 ' This is the volume per detector unit over the segment from the previous point to
                 ' this one. The checks above keep the divisor positive. Example: detector 100 then
                 ' 300 with volume 50 gives 50 / 200 = 0.25.
-                fVremen = (DTDate.Rows(i).Item(2) / (DTDate.Rows(i).Item(1) - DTDate.Rows(i - 1).Item(1)))
+                fVremen = (DTData.Rows(i).Item(2) / (DTData.Rows(i).Item(1) - DTData.Rows(i - 1).Item(1)))
 
                 ' Neighbouring segments with exactly equal ratios share one row, and only that
                 ' row's detector value moves on. Example: points 100, 300, 500 with volumes 0, 50,
@@ -121,18 +121,18 @@ Partial Public Class TorroRa
 
                 End If
 
-                fVremen = DTDate.Rows(i).Item(1)
+                fVremen = DTData.Rows(i).Item(1)
                 DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(1) = fVremen
                 ' Row 0 is skipped here because validation has already forced its volume to 0. The
                 ' sum is the full table volume, stored as a Single at 1108..1111.
-                uSummVolum = uSummVolum + DTDate.Rows(i).Item(2)
+                uSummVolum = uSummVolum + DTData.Rows(i).Item(2)
 
             Next
 
             ' The closing row sits 1% above the last detector value, so 500 gives 505, and it
             ' carries a fixed ratio of 1000000.
             DTKoefFile.Rows.Add()
-            fVremen = (DTDate.Rows(DTDate.Rows.Count - 1).Item(1) * 1.01)
+            fVremen = (DTData.Rows(DTData.Rows.Count - 1).Item(1) * 1.01)
             DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(0) = DTKoefFile.Rows.Count
             DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(1) = fVremen
             DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(2) = 1000000.0
@@ -248,18 +248,18 @@ Partial Public Class TorroRa
         ' Calibration mode uses two points. Row 0 is taken here as the empty point with volume 0,
         ' and row 1 is taken in btnDownZapis as the full point with volume 100.
         If tsmKalibrovka.Checked = True Then
-            If DTDate.Rows.Count = 0 Then
-                DTDate.Rows.Add()
-                DTDate.Rows(DTDate.Rows.Count - 1).Item(0) = DTDate.Rows.Count.ToString
+            If DTData.Rows.Count = 0 Then
+                DTData.Rows.Add()
+                DTData.Rows(DTData.Rows.Count - 1).Item(0) = DTData.Rows.Count.ToString
             End If
             Try
                 ' A detector reading that cannot be stored falls back to 0.
-                DTDate.Rows(0).Item(1) = uiDetektorTar
+                DTData.Rows(0).Item(1) = uiDetektorTar
             Catch ex As Exception
-                DTDate.Rows(0).Item(1) = 0
+                DTData.Rows(0).Item(1) = 0
             End Try
-            DTDate.Rows(0).Item(2) = 0
-            If DTDate.Rows.Count > 2 Then
+            DTData.Rows(0).Item(2) = 0
+            If DTData.Rows.Count > 2 Then
                 If tsmRus.Checked = True Then
                     MessageBox.Show("Большое количество записей! Удалите лишние записи!", "Внимание!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return
@@ -274,7 +274,7 @@ Partial Public Class TorroRa
             If iTipPribora = 70 Then
                 If rbFin.Checked = True Then
                     ' This only warns; the detector value in row 0 stays in the table.
-                    If DTDate.Rows(0).Item(1) > 8000 Then
+                    If DTData.Rows(0).Item(1) > 8000 Then
                         If tsmRus.Checked = True Then MessageBox.Show("Значение детектора для данного режима выхода не должно превышать 8000! Смените диапазон датчика и повторите операцию!", "Внимание!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         If tsmEng.Checked = True Then MessageBox.Show("The Value Detector for current Output Mode must not exceed 8000! Change the Range of the Sensor and repeat operation!", "Attention!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
@@ -295,13 +295,13 @@ Partial Public Class TorroRa
                 ' row numbers keep their order.
                 If iIndexIzm > 0 Then
 
-                    iVremen = DTDate.Rows(iIndexIzm - 1).Item(1)
-                    DTDate.Rows(iIndexIzm - 1).Item(1) = DTDate.Rows(iIndexIzm).Item(1)
-                    DTDate.Rows(iIndexIzm).Item(1) = iVremen
+                    iVremen = DTData.Rows(iIndexIzm - 1).Item(1)
+                    DTData.Rows(iIndexIzm - 1).Item(1) = DTData.Rows(iIndexIzm).Item(1)
+                    DTData.Rows(iIndexIzm).Item(1) = iVremen
 
-                    uVremen = DTDate.Rows(iIndexIzm - 1).Item(2)
-                    DTDate.Rows(iIndexIzm - 1).Item(2) = DTDate.Rows(iIndexIzm).Item(2)
-                    DTDate.Rows(iIndexIzm).Item(2) = uVremen
+                    uVremen = DTData.Rows(iIndexIzm - 1).Item(2)
+                    DTData.Rows(iIndexIzm - 1).Item(2) = DTData.Rows(iIndexIzm).Item(2)
+                    DTData.Rows(iIndexIzm).Item(2) = uVremen
 
                     ' The cursor follows the moved record, so repeated clicks keep moving the same
                     ' record.
@@ -317,21 +317,21 @@ Partial Public Class TorroRa
 
     Private Sub btnDownZapis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDownZapis.Click
         If tsmKalibrovka.Checked = True Then
-            If DTDate.Rows.Count = 0 Then
-                DTDate.Rows.Add()
-                DTDate.Rows(DTDate.Rows.Count - 1).Item(0) = DTDate.Rows.Count.ToString
+            If DTData.Rows.Count = 0 Then
+                DTData.Rows.Add()
+                DTData.Rows(DTData.Rows.Count - 1).Item(0) = DTData.Rows.Count.ToString
             End If
-            If DTDate.Rows.Count = 1 Then
-                DTDate.Rows.Add()
-                DTDate.Rows(DTDate.Rows.Count - 1).Item(0) = DTDate.Rows.Count.ToString
+            If DTData.Rows.Count = 1 Then
+                DTData.Rows.Add()
+                DTData.Rows(DTData.Rows.Count - 1).Item(0) = DTData.Rows.Count.ToString
             End If
             Try
-                DTDate.Rows(1).Item(1) = uiDetektorTar
+                DTData.Rows(1).Item(1) = uiDetektorTar
             Catch ex As Exception
-                DTDate.Rows(1).Item(1) = 0
+                DTData.Rows(1).Item(1) = 0
             End Try
-            DTDate.Rows(1).Item(2) = 100
-            If DTDate.Rows.Count > 2 Then
+            DTData.Rows(1).Item(2) = 100
+            If DTData.Rows.Count > 2 Then
                 If tsmRus.Checked = True Then
                     MessageBox.Show("Большое количество записей! Удалите лишние записи!", "Внимание!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
@@ -341,7 +341,7 @@ Partial Public Class TorroRa
             End If
             If iTipPribora = 70 Then
                 If rbFin.Checked = True Then
-                    If DTDate.Rows(1).Item(1) > 8000 Then
+                    If DTData.Rows(1).Item(1) > 8000 Then
                         If tsmRus.Checked = True Then MessageBox.Show("Значение детектора для данного режима выхода не должно превышать 8000! Смените диапазон датчика и повторите операцию!", "Внимание!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         If tsmEng.Checked = True Then MessageBox.Show("The Value for this Mode the Detector Output should not exceed 8000! Change the Range of the Sensor and repeat operation!", "Attention!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
@@ -359,15 +359,15 @@ Partial Public Class TorroRa
                 iIndexIzm = DataGridView1.CurrentRow.Index
 
                 ' The last row cannot move down.
-                If iIndexIzm < (DTDate.Rows.Count - 1) Then
+                If iIndexIzm < (DTData.Rows.Count - 1) Then
 
-                    iVremen = DTDate.Rows(iIndexIzm + 1).Item(1)
-                    DTDate.Rows(iIndexIzm + 1).Item(1) = DTDate.Rows(iIndexIzm).Item(1)
-                    DTDate.Rows(iIndexIzm).Item(1) = iVremen
+                    iVremen = DTData.Rows(iIndexIzm + 1).Item(1)
+                    DTData.Rows(iIndexIzm + 1).Item(1) = DTData.Rows(iIndexIzm).Item(1)
+                    DTData.Rows(iIndexIzm).Item(1) = iVremen
 
-                    uVremen = DTDate.Rows(iIndexIzm + 1).Item(2)
-                    DTDate.Rows(iIndexIzm + 1).Item(2) = DTDate.Rows(iIndexIzm).Item(2)
-                    DTDate.Rows(iIndexIzm).Item(2) = uVremen
+                    uVremen = DTData.Rows(iIndexIzm + 1).Item(2)
+                    DTData.Rows(iIndexIzm + 1).Item(2) = DTData.Rows(iIndexIzm).Item(2)
+                    DTData.Rows(iIndexIzm).Item(2) = uVremen
 
                     DataGridView1.CurrentCell = DataGridView1.Rows(iIndexIzm + 1).Cells(0)
 

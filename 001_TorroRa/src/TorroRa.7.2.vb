@@ -172,8 +172,8 @@ Partial Public Class TorroRa
         ' for the newly selected option. Column 2 holds litres when no axle sensor is used and
         ' kilograms for either sensor type.
         If rbDatNot.Checked = True Then
-            If tsmRus.Checked = True Then DTDate.Columns.Item(2).ColumnName = "Объем, л"
-            If tsmEng.Checked = True Then DTDate.Columns.Item(2).ColumnName = "Volume, l"
+            If tsmRus.Checked = True Then DTData.Columns.Item(2).ColumnName = "Объем, л"
+            If tsmEng.Checked = True Then DTData.Columns.Item(2).ColumnName = "Volume, l"
         End If
 
     End Sub
@@ -182,8 +182,8 @@ Partial Public Class TorroRa
 
         ' Pressure and displacement sensors share the same load caption.
         If rbDatP.Checked = True Then
-            If tsmRus.Checked = True Then DTDate.Columns.Item(2).ColumnName = "Масса, кг"
-            If tsmEng.Checked = True Then DTDate.Columns.Item(2).ColumnName = "Load, kg"
+            If tsmRus.Checked = True Then DTData.Columns.Item(2).ColumnName = "Масса, кг"
+            If tsmEng.Checked = True Then DTData.Columns.Item(2).ColumnName = "Load, kg"
         End If
 
 
@@ -192,8 +192,8 @@ Partial Public Class TorroRa
     Private Sub rbDatG_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbDatG.CheckedChanged
 
         If rbDatG.Checked = True Then
-            If tsmRus.Checked = True Then DTDate.Columns.Item(2).ColumnName = "Масса, кг"
-            If tsmEng.Checked = True Then DTDate.Columns.Item(2).ColumnName = "Load, kg"
+            If tsmRus.Checked = True Then DTData.Columns.Item(2).ColumnName = "Масса, кг"
+            If tsmEng.Checked = True Then DTData.Columns.Item(2).ColumnName = "Load, kg"
         End If
 
     End Sub
@@ -224,17 +224,17 @@ Partial Public Class TorroRa
             sw = New StreamWriter(sFileName, False, System.Text.Encoding.GetEncoding(1251))
             Using sw
 
-                ' Commits the cell being edited in the grid into DTDate, otherwise the last
+                ' Commits the cell being edited in the grid into DTData, otherwise the last
                 ' typed value would not be written.
                 DataGridView1.EndEdit()
 
                 ' Format is one row per line with columns 0, 1 and 2 joined by single spaces and
                 ' ended with CRLF. The loader splits on spaces and tabs, so a cell value
                 ' containing either would shift the following values into later columns.
-                For i = 0 To DTDate.Rows.Count - 1
-                    sw.Write("" + DTDate.Rows(i).Item(0).ToString + " ")
-                    sw.Write("" + DTDate.Rows(i).Item(1).ToString + " ")
-                    sw.Write("" + DTDate.Rows(i).Item(2).ToString + vbCrLf)
+                For i = 0 To DTData.Rows.Count - 1
+                    sw.Write("" + DTData.Rows(i).Item(0).ToString + " ")
+                    sw.Write("" + DTData.Rows(i).Item(1).ToString + " ")
+                    sw.Write("" + DTData.Rows(i).Item(2).ToString + vbCrLf)
                 Next
 
                 sw.Close()
@@ -275,12 +275,12 @@ Partial Public Class TorroRa
 
             ' The table is emptied before the first row is parsed, so a failure partway through
             ' leaves only part of the file loaded rather than the previous contents.
-            DTDate.Clear()
+            DTData.Clear()
 
             While (Not s Is Nothing)
                 ' A row is added for every line, blank ones included, so a trailing empty line in
                 ' the file becomes an empty table row.
-                DTDate.Rows.Add()
+                DTData.Rows.Add()
                 Dim words() As String
                 Dim i As Integer
                 ' Split yields an empty token for each extra separator, and i still advances past
@@ -291,7 +291,7 @@ Partial Public Class TorroRa
                 i = 0
                 For Each word As String In words
                     If word.Trim <> "" Then
-                        DTDate.Rows(DTDate.Rows.Count - 1).Item(i) = word
+                        DTData.Rows(DTData.Rows.Count - 1).Item(i) = word
                     End If
                     i = i + 1
                 Next word

@@ -29,7 +29,7 @@ Partial Public Class TorroRa
             DataGridView1.EndEdit()
 
             ''''''''''первое значение должно быть 0 Литров
-            If (DTDate.Rows(0).Item(2) <> 0) Then
+            If (DTData.Rows(0).Item(2) <> 0) Then
                 If tsmRus.Checked Then
                     MessageBox.Show("Данные таблицы тарировки ошибочны! Объем в первой строке должен быть равен 0. Значение детектора при пустом баке.", "Внимание!")
                     Exit Sub
@@ -41,11 +41,11 @@ Partial Public Class TorroRa
             End If
 
             ''''''''' Прверяю, чтобы все значения во второй и следующих строках не были отрицательные и равны нулю
-            For i = 0 To DTDate.Rows.Count - 2
+            For i = 0 To DTData.Rows.Count - 2
                 ' Column 2 is the volume added since the previous row, not a running total: Summ
                 ' adds these values up, and each coefficient divides one of them by one detector
                 ' step.
-                If (DTDate.Rows(i + 1).Item(2) <= 0) Then
+                If (DTData.Rows(i + 1).Item(2) <= 0) Then
                     If tsmRus.Checked Then
                         MessageBox.Show("Данные таблицы тарировки ошибочны! Объем во второй и далее строках не должен быть равен 0 или отрицательный.", "Внимание!")
                         Exit Sub
@@ -56,7 +56,7 @@ Partial Public Class TorroRa
                     End If
                 End If
                 ''''''''''проверка чтобы следующее значение детектора в следующей строке было больше предыдущего.
-                If (DTDate.Rows(i).Item(1) >= DTDate.Rows(i + 1).Item(1)) Then
+                If (DTData.Rows(i).Item(1) >= DTData.Rows(i + 1).Item(1)) Then
                     If tsmRus.Checked Then
                         MessageBox.Show("Данные таблицы тарировки ошибочны! Предыдущее значение детектора не может быть больше либо равно следующему.", "Внимание!")
                         Exit Sub
@@ -86,21 +86,21 @@ Partial Public Class TorroRa
             DTKoefFile.Rows.Add()
             ' The first row sits 1% below the empty reading with coefficient 0. For example, an
             ' empty reading of 200 gives 198.
-            fPropIndic = DTDate.Rows(0).Item(1) * 0.99
+            fPropIndic = DTData.Rows(0).Item(1) * 0.99
             DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(0) = DTKoefFile.Rows.Count
             DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(1) = fPropIndic
             DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(2) = 0.0
 
             ' The second row repeats the empty reading itself, also with coefficient 0.
             DTKoefFile.Rows.Add()
-            fPropIndic = DTDate.Rows(0).Item(1)
+            fPropIndic = DTData.Rows(0).Item(1)
             DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(0) = DTKoefFile.Rows.Count
             DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(1) = fPropIndic
             DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(2) = 0.0
-            For i = 1 To DTDate.Rows.Count - 1
+            For i = 1 To DTData.Rows.Count - 1
                 ' The coefficient is litres per detector unit over one interval. For example, rows
                 ' (200,0) and (600,40) give 40/400 = 0.1.
-                fCurKoeff = DTDate.Rows(i).Item(2) / (DTDate.Rows(i).Item(1) - DTDate.Rows(i - 1).Item(1))
+                fCurKoeff = DTData.Rows(i).Item(2) / (DTData.Rows(i).Item(1) - DTData.Rows(i - 1).Item(1))
                 ' An interval with the same coefficient as the last stored row adds no row. It
                 ' only moves that row's detector end point forward. For example,
                 ' (200,0),(600,40),(1000,40) give 0.1 twice and end up as a single row ending at
@@ -110,15 +110,15 @@ Partial Public Class TorroRa
                     DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(0) = DTKoefFile.Rows.Count
                     DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(2) = fCurKoeff
                 End If
-                fPropIndic = DTDate.Rows(i).Item(1)
+                fPropIndic = DTData.Rows(i).Item(1)
                 DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(1) = fPropIndic
-                Summ = Summ + DTDate.Rows(i).Item(2)
+                Summ = Summ + DTData.Rows(i).Item(2)
             Next
 
             DTKoefFile.Rows.Add()
             ' The closing row sits 1% above the last reading with coefficient 1000000. For
             ' example, a last reading of 1000 gives 1010.
-            fPropIndic = DTDate.Rows(DTDate.Rows.Count - 1).Item(1) * 1.01
+            fPropIndic = DTData.Rows(DTData.Rows.Count - 1).Item(1) * 1.01
             DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(0) = DTKoefFile.Rows.Count
             DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(1) = fPropIndic
             DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(2) = 1000000.0
@@ -254,18 +254,18 @@ Partial Public Class TorroRa
         If tsmKalibrovka.Checked Then
             ' In calibration mode, row 0 is the empty-tank point. It takes the current
             ' uiDetektorTar reading and volume 0, and at most two rows are allowed.
-            If DTDate.Rows.Count = 0 Then
-                DTDate.Rows.Add()
-                DTDate.Rows(DTDate.Rows.Count - 1).Item(0) = DTDate.Rows.Count.ToString
+            If DTData.Rows.Count = 0 Then
+                DTData.Rows.Add()
+                DTData.Rows(DTData.Rows.Count - 1).Item(0) = DTData.Rows.Count.ToString
             End If
 
             Try
-                DTDate.Rows(0).Item(1) = uiDetektorTar
+                DTData.Rows(0).Item(1) = uiDetektorTar
             Catch ex As Exception
-                DTDate.Rows(0).Item(1) = 0
+                DTData.Rows(0).Item(1) = 0
             End Try
-            DTDate.Rows(0).Item(2) = 0
-            If (DTDate.Rows.Count > 2) Then
+            DTData.Rows(0).Item(2) = 0
+            If (DTData.Rows.Count > 2) Then
                 If tsmRus.Checked Then
                     MessageBox.Show("Большое количество записей! Удалите лишние записи!", "Внимание!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
@@ -284,12 +284,12 @@ Partial Public Class TorroRa
             ' no current row, or being on row 0, does nothing.
             CRowIndex = DataGridView1.CurrentRow.Index
             If (CRowIndex > 0) Then
-                iPropPribor = DTDate.Rows(CRowIndex - 1).Item(1)
-                DTDate.Rows(CRowIndex - 1).Item(1) = DTDate.Rows(CRowIndex).Item(1)
-                DTDate.Rows(CRowIndex).Item(1) = iPropPribor
-                uiPropPribor = DTDate.Rows(CRowIndex - 1).Item(2)
-                DTDate.Rows(CRowIndex - 1).Item(2) = DTDate.Rows(CRowIndex).Item(2)
-                DTDate.Rows(CRowIndex).Item(2) = uiPropPribor
+                iPropPribor = DTData.Rows(CRowIndex - 1).Item(1)
+                DTData.Rows(CRowIndex - 1).Item(1) = DTData.Rows(CRowIndex).Item(1)
+                DTData.Rows(CRowIndex).Item(1) = iPropPribor
+                uiPropPribor = DTData.Rows(CRowIndex - 1).Item(2)
+                DTData.Rows(CRowIndex - 1).Item(2) = DTData.Rows(CRowIndex).Item(2)
+                DTData.Rows(CRowIndex).Item(2) = uiPropPribor
                 DataGridView1.CurrentCell = DataGridView1.Rows(CRowIndex - 1).Cells(0)
             End If
         Catch ex As Exception
@@ -305,22 +305,22 @@ Partial Public Class TorroRa
         ' In calibration mode, row 1 is the full-tank point with volume 100, and no rows are
         ' moved.
         If tsmKalibrovka.Checked Then
-            If DTDate.Rows.Count = 0 Then
-                DTDate.Rows.Add()
-                DTDate.Rows(DTDate.Rows.Count - 1).Item(0) = DTDate.Rows.Count.ToString
+            If DTData.Rows.Count = 0 Then
+                DTData.Rows.Add()
+                DTData.Rows(DTData.Rows.Count - 1).Item(0) = DTData.Rows.Count.ToString
             End If
-            If DTDate.Rows.Count = 1 Then
-                DTDate.Rows.Add()
-                DTDate.Rows(DTDate.Rows.Count - 1).Item(0) = DTDate.Rows.Count.ToString
+            If DTData.Rows.Count = 1 Then
+                DTData.Rows.Add()
+                DTData.Rows(DTData.Rows.Count - 1).Item(0) = DTData.Rows.Count.ToString
             End If
             Try
-                DTDate.Rows(1).Item(1) = uiDetektorTar
+                DTData.Rows(1).Item(1) = uiDetektorTar
             Catch ex As Exception
-                DTDate.Rows(1).Item(1) = 0
+                DTData.Rows(1).Item(1) = 0
             End Try
-            DTDate.Rows(1).Item(2) = 100
+            DTData.Rows(1).Item(2) = 100
 
-            If (DTDate.Rows.Count > 2) Then
+            If (DTData.Rows.Count > 2) Then
                 If tsmRus.Checked Then MessageBox.Show("Большое количество записей! Удалите лишние записи!", "Внимание!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 If tsmEng.Checked Then MessageBox.Show("A large Number of records! Remove unnecessary Entries!", "Attention!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
@@ -328,13 +328,13 @@ Partial Public Class TorroRa
             Try
                 CRowIndex = DataGridView1.CurrentRow.Index
                 ' The last row has no row below it, so it is not moved.
-                If (CRowIndex < DTDate.Rows.Count - 1) Then
-                    iPropPribor = DTDate.Rows(CRowIndex + 1).Item(1)
-                    DTDate.Rows(CRowIndex + 1).Item(1) = DTDate.Rows(CRowIndex).Item(1)
-                    DTDate.Rows(CRowIndex).Item(1) = iPropPribor
-                    uiPropPribor = DTDate.Rows(CRowIndex + 1).Item(2)
-                    DTDate.Rows(CRowIndex + 1).Item(2) = DTDate.Rows(CRowIndex).Item(2)
-                    DTDate.Rows(CRowIndex).Item(2) = uiPropPribor
+                If (CRowIndex < DTData.Rows.Count - 1) Then
+                    iPropPribor = DTData.Rows(CRowIndex + 1).Item(1)
+                    DTData.Rows(CRowIndex + 1).Item(1) = DTData.Rows(CRowIndex).Item(1)
+                    DTData.Rows(CRowIndex).Item(1) = iPropPribor
+                    uiPropPribor = DTData.Rows(CRowIndex + 1).Item(2)
+                    DTData.Rows(CRowIndex + 1).Item(2) = DTData.Rows(CRowIndex).Item(2)
+                    DTData.Rows(CRowIndex).Item(2) = uiPropPribor
                     DataGridView1.CurrentCell = DataGridView1.Rows(CRowIndex + 1).Cells(0)
                 End If
             Catch ex As Exception

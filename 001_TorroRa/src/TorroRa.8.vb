@@ -189,23 +189,23 @@ Partial Public Class TorroRa
         btnSaveDataWeight.Text = "Сохранить данные"
         btnReReadWeight.Text = "Прочесть данные"
 
-        ' The try swallows failures such as DTDate having fewer than three columns or a new name
+        ' The try swallows failures such as DTData having fewer than three columns or a new name
         ' already used by another column. Renames after the failing one in this block are skipped,
         ' and column 0 keeps its name.
         Try
-            DTDate.Columns.Item(1).ColumnName = "Напржение, В"
-            DTDate.Columns.Item(2).ColumnName = "Объем, л"
+            DTData.Columns.Item(1).ColumnName = "Напржение, В"
+            DTData.Columns.Item(2).ColumnName = "Объем, л"
             ' The header becomes frequency instead of voltage when rbChastotnSensor is checked at
             ' the moment this runs; changing that option later does not rename the column from
             ' here.
             If rbChastotnSensor.Checked Then
-                DTDate.Columns.Item(1).ColumnName = "Частота, Гц"
-                DTDate.Columns.Item(2).ColumnName = "Объем, л"
+                DTData.Columns.Item(1).ColumnName = "Частота, Гц"
+                DTData.Columns.Item(2).ColumnName = "Объем, л"
             End If
         Catch ex As Exception
 
         End Try
-        ' This is a separate try so that a failure renaming DTDate does not stop DTSumm from being
+        ' This is a separate try so that a failure renaming DTData does not stop DTSumm from being
         ' renamed. Column 0 keeps its name.
         Try
             DTSumm.Columns.Item(1).ColumnName = "Адрес"
@@ -405,11 +405,11 @@ Partial Public Class TorroRa
         ' These are the same column renames as in psRus; the try swallows the same failures, and
         ' column 0 of each table keeps its name.
         Try
-            DTDate.Columns.Item(1).ColumnName = "Voltage, V"
-            DTDate.Columns.Item(2).ColumnName = "Volume, l"
+            DTData.Columns.Item(1).ColumnName = "Voltage, V"
+            DTData.Columns.Item(2).ColumnName = "Volume, l"
             If rbChastotnSensor.Checked Then
-                DTDate.Columns.Item(1).ColumnName = "Frequency, Hz"
-                DTDate.Columns.Item(2).ColumnName = "Volume, l"
+                DTData.Columns.Item(1).ColumnName = "Frequency, Hz"
+                DTData.Columns.Item(2).ColumnName = "Volume, l"
             End If
         Catch ex As Exception
         End Try
@@ -489,16 +489,16 @@ Partial Public Class TorroRa
             ' existing file is overwritten, not appended to.
             Using writer As New IO.StreamWriter(sFile, False, System.Text.Encoding.GetEncoding(1251))
                 Dim i As Integer
-                ' Ends any cell edit still open in DataGridView1 before DTDate is read.
+                ' Ends any cell edit still open in DataGridView1 before DTData is read.
                 DataGridView1.EndEdit()
-                For i = 0 To DTDate.Rows.Count - 1
+                For i = 0 To DTData.Rows.Count - 1
                     ' Fields are written space-separated in column order 0, 1, 2, which is the
                     ' layout the loader splits on. A value that holds a space or tab would load
                     ' into the wrong columns. A null cell writes as empty text, and the loader
                     ' reads that back as an unset column.
-                    writer.Write(DTDate.Rows(i).Item(0).ToString + " ")
-                    writer.Write(DTDate.Rows(i).Item(1).ToString + " ")
-                    writer.Write(DTDate.Rows(i).Item(2).ToString + vbNewLine)
+                    writer.Write(DTData.Rows(i).Item(0).ToString + " ")
+                    writer.Write(DTData.Rows(i).Item(1).ToString + " ")
+                    writer.Write(DTData.Rows(i).Item(2).ToString + vbNewLine)
                 Next
                 writer.Close()
             End Using
@@ -533,12 +533,12 @@ Partial Public Class TorroRa
             ' The table is cleared only after the file has opened and its first line has been
             ' read. A file that cannot be opened leaves the current table unchanged, while an
             ' empty file leaves the table empty.
-            DTDate.Clear()
+            DTData.Clear()
             Dim j As Integer
             While Not (linee Is Nothing)
                 ' Every line adds one row before its fields are filled, blank lines included, so a
                 ' blank line becomes a row with every column at its default.
-                DTDate.Rows.Add()
+                DTData.Rows.Add()
                 Dim fields() As String
                 ' Splitting on space and tab keeps an empty field for each doubled separator, and
                 ' j still moves past it. A blank field therefore leaves its column at the new
@@ -547,11 +547,11 @@ Partial Public Class TorroRa
                 fields = linee.Split(New Char() {" "c, Chr(9)})
                 j = 0
                 For Each stroka As String In fields
-                    ' The text goes in as a string, and DTDate converts it to each column's type.
+                    ' The text goes in as a string, and DTData converts it to each column's type.
                     ' Text it cannot convert throws into the catch, as does a line with more
-                    ' fields than DTDate has columns. The rows read so far then stay in the table.
+                    ' fields than DTData has columns. The rows read so far then stay in the table.
                     ' A leading space shifts every field one column right.
-                    If stroka.Trim <> "" Then DTDate.Rows(DTDate.Rows.Count - 1).Item(j) = stroka
+                    If stroka.Trim <> "" Then DTData.Rows(DTData.Rows.Count - 1).Item(j) = stroka
                     j = j + 1
                 Next
                 linee = reader.ReadLine()

@@ -668,9 +668,9 @@ Partial Public Class TorroRa
     End Sub
 
     ''' <summary>
-    ''' Handles both rbDifference01 and rbDifference02. Besides the interfaces, it renames DTDate
+    ''' Handles both rbDifference01 and rbDifference02. Besides the interfaces, it renames DTData
     ''' columns 1 and 2 to the units for this device. Type 1 gets V and kg, type 2 below iVerHard 10
-    ''' gets mV and kg, and all others get V and t. Column 0 keeps its name. DTDate needs at least
+    ''' gets mV and kg, and all others get V and t. Column 0 keeps its name. DTData needs at least
     ''' three columns or Columns.Item throws. A name already used by another column raises
     ''' DuplicateNameException.
     ''' </summary>
@@ -686,15 +686,15 @@ Partial Public Class TorroRa
                 cbSmeschenieAnalog.Enabled = True
                 rbAnalogInput.Checked = True
                 If tsmRus.Checked = True Then
-                    DTDate.Columns.Item(1).ColumnName = "Напряжение, В"
-                    DTDate.Columns.Item(2).ColumnName = "Нагрузка, кг"
+                    DTData.Columns.Item(1).ColumnName = "Напряжение, В"
+                    DTData.Columns.Item(2).ColumnName = "Нагрузка, кг"
 
                 End If
                 ' Runs after the Russian block, so if both language items are checked the English
                 ' names win.
                 If tsmEng.Checked = True Then
-                    DTDate.Columns.Item(1).ColumnName = "Voltage, V"
-                    DTDate.Columns.Item(2).ColumnName = "Load, kg"
+                    DTData.Columns.Item(1).ColumnName = "Voltage, V"
+                    DTData.Columns.Item(2).ColumnName = "Load, kg"
 
                 End If
             ElseIf iTipPribora = 2 And iVerHard < 10 Then
@@ -715,13 +715,13 @@ Partial Public Class TorroRa
                 gbRS232.Enabled = True
                 rbExternalNetworkRS232.Enabled = True
                 If tsmRus.Checked = True Then
-                    DTDate.Columns.Item(1).ColumnName = "Напряжение, мВ"
-                    DTDate.Columns.Item(2).ColumnName = "Нагрузка, кг"
+                    DTData.Columns.Item(1).ColumnName = "Напряжение, мВ"
+                    DTData.Columns.Item(2).ColumnName = "Нагрузка, кг"
 
                 End If
                 If tsmEng.Checked = True Then
-                    DTDate.Columns.Item(1).ColumnName = "Voltage, mV"
-                    DTDate.Columns.Item(2).ColumnName = "Load, kg"
+                    DTData.Columns.Item(1).ColumnName = "Voltage, mV"
+                    DTData.Columns.Item(2).ColumnName = "Load, kg"
                 End If
             Else
                 ClearCheck(gbInterfaces, False)
@@ -752,13 +752,13 @@ Partial Public Class TorroRa
                     rbJ1939Protocol.Enabled = False
                 End If
                 If tsmRus.Checked = True Then
-                    DTDate.Columns.Item(1).ColumnName = "Напряжение, В"
-                    DTDate.Columns.Item(2).ColumnName = "Нагрузка, т"
+                    DTData.Columns.Item(1).ColumnName = "Напряжение, В"
+                    DTData.Columns.Item(2).ColumnName = "Нагрузка, т"
 
                 End If
                 If tsmEng.Checked = True Then
-                    DTDate.Columns.Item(1).ColumnName = "Voltage, V"
-                    DTDate.Columns.Item(2).ColumnName = "Load, t"
+                    DTData.Columns.Item(1).ColumnName = "Voltage, V"
+                    DTData.Columns.Item(2).ColumnName = "Load, t"
 
                 End If
             End If

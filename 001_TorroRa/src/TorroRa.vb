@@ -39,7 +39,7 @@ Partial Public Class TorroRa
     Dim bufferFlashFile(8192) As Byte
     Dim iFaza As Integer = 0
     Dim iErrorRS232Kol As Integer = 0
-    Private WithEvents DTDate As DataTable
+    Private WithEvents DTData As DataTable
     Dim uiExchange As UInt32 = 0
     Dim u32SerNom As UInt32 = 0
     Dim u32NomCommand As Integer = 0

@@ -17,7 +17,7 @@ Partial Public Class BriraVel
 
     Private iFaza As Integer = 0
     Private iErrorRS232Kol As Integer = 0
-    Private DTDate(11) As DataTable
+    Private DTData(11) As DataTable
 
     Private uiDetektorTar(3) As UInteger
     Private uiCOMPortOn As UInteger = 0 'Признак открытия ком-порта

@@ -275,7 +275,7 @@ Partial Public Class BriraVel
         For ik = 0 To 11
             ' DTKoef is cleared for every table, so after the loop it holds only table 11.
             DTKoef.Clear()
-            DTDate(ik).Clear()
+            DTData(ik).Clear()
             Pribavka = 0
             ' Table ik covers 4096 + 2048·ik to 4095 + 2048·(ik+1), for example 6144 to 8191 for
             ' ik = 1. It is read in 8-byte entries: a UInt32 count followed by a Single
@@ -302,7 +302,7 @@ Partial Public Class BriraVel
                 DTKoef.Rows(DTKoef.Rows.Count - 1).Item(1) = BitConverter.ToUInt32(a, 0)
                 DTKoef.Rows(DTKoef.Rows.Count - 1).Item(2) = fWork
                 ' A coefficient of exactly 1000000 ends the table after its row has already gone
-                ' into DTKoef, so that entry never reaches DTDate.
+                ' into DTKoef, so that entry never reaches DTData.
                 If fWork = 1000000.0 Then
                     Exit For
                 End If
@@ -313,10 +313,10 @@ Partial Public Class BriraVel
                 ' difference times that entry's coefficient: counts 100 and 300 with coefficient
                 ' 0.5 give 100.
                 If Otshet > 4096 + (2048 * ik) Then
-                    DTDate(ik).Rows.Add()
-                    DTDate(ik).Rows(DTDate(ik).Rows.Count - 1).Item(0) = DTDate(ik).Rows.Count.ToString
-                    DTDate(ik).Rows(DTDate(ik).Rows.Count - 1).Item(1) = BitConverter.ToUInt32(a, 0)
-                    DTDate(ik).Rows(DTDate(ik).Rows.Count - 1).Item(2) = (DTKoef.Rows(DTKoef.Rows.Count - 1).Item(1) - DTKoef.Rows(DTKoef.Rows.Count - 2).Item(1)) * fWork
+                    DTData(ik).Rows.Add()
+                    DTData(ik).Rows(DTData(ik).Rows.Count - 1).Item(0) = DTData(ik).Rows.Count.ToString
+                    DTData(ik).Rows(DTData(ik).Rows.Count - 1).Item(1) = BitConverter.ToUInt32(a, 0)
+                    DTData(ik).Rows(DTData(ik).Rows.Count - 1).Item(2) = (DTKoef.Rows(DTKoef.Rows.Count - 1).Item(1) - DTKoef.Rows(DTKoef.Rows.Count - 2).Item(1)) * fWork
                     Pribavka += (((DTKoef.Rows(DTKoef.Rows.Count - 1).Item(1) - DTKoef.Rows(DTKoef.Rows.Count - 2).Item(1))) * fWork)
                 End If
             Next
@@ -391,18 +391,18 @@ Partial Public Class BriraVel
         ' Column headers are fixed here from the language chosen at start-up. A later language
         ' change does not rename them.
         For ik = 0 To 11
-            DTDate(ik) = New DataTable("MyDataTable")
-            DTDate(ik).Columns.Add("№", Type.GetType("System.Int32"))
+            DTData(ik) = New DataTable("MyDataTable")
+            DTData(ik).Columns.Add("№", Type.GetType("System.Int32"))
             If tsmRus.Checked Then
-                DTDate(ik).Columns.Add("Значение, мВ", Type.GetType("System.Int32"))
-                DTDate(ik).Columns.Add("Нагрузка, кг", Type.GetType("System.Decimal"))
+                DTData(ik).Columns.Add("Значение, мВ", Type.GetType("System.Int32"))
+                DTData(ik).Columns.Add("Нагрузка, кг", Type.GetType("System.Decimal"))
             End If
             If tsmEng.Checked Then
-                DTDate(ik).Columns.Add("Value, mV", Type.GetType("System.Int32"))
-                DTDate(ik).Columns.Add("Load, kg", Type.GetType("System.Decimal"))
+                DTData(ik).Columns.Add("Value, mV", Type.GetType("System.Int32"))
+                DTData(ik).Columns.Add("Load, kg", Type.GetType("System.Decimal"))
             End If
         Next
-        DataGridView1.DataSource = DTDate(0)
+        DataGridView1.DataSource = DTData(0)
         DataGridView1.Columns(0).SortMode = DataGridViewColumnSortMode.NotSortable
         DataGridView1.Columns(1).SortMode = DataGridViewColumnSortMode.NotSortable
         DataGridView1.Columns(2).SortMode = DataGridViewColumnSortMode.NotSortable

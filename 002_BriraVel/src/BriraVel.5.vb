@@ -49,35 +49,35 @@ Partial Public Class BriraVel
 #Region "Tablicy kalibrovki/tarirovki"
     Private Sub btnAddZapis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddZapis.Click
         'dobavleniye strok v tablicu tarirovki
-        DTDate(uiSelTable).Rows.Add()
+        DTData(uiSelTable).Rows.Add()
         'zapolnenie pervogo stolbca nomerami
-        DTDate(uiSelTable).Rows(DTDate(uiSelTable).Rows.Count - 1).Item(0) = DTDate(uiSelTable).Rows.Count.ToString
+        DTData(uiSelTable).Rows(DTData(uiSelTable).Rows.Count - 1).Item(0) = DTData(uiSelTable).Rows.Count.ToString
 
         'zapolnenie kanala detektora v novoy zapisi
         Try
             ' Integer division maps three tables onto one entry: tables 0-2 use index 0, tables
             ' 3-5 use index 1, and so on.
-            DTDate(uiSelTable).Rows(DTDate(uiSelTable).Rows.Count - 1).Item(1) = uiDetektorTar(uiSelTable \ 3)
+            DTData(uiSelTable).Rows(DTData(uiSelTable).Rows.Count - 1).Item(1) = uiDetektorTar(uiSelTable \ 3)
         Catch ex As Exception
-            DTDate(uiSelTable).Rows(DTDate(uiSelTable).Rows.Count - 1).Item(1) = 0
+            DTData(uiSelTable).Rows(DTData(uiSelTable).Rows.Count - 1).Item(1) = 0
         End Try
         'zapolnenie znacheniem nagruzki. dlya vseh krome pervoi strochki znachenie iz combobox
-        If DTDate(uiSelTable).Rows.Count > 1 Then
+        If DTData(uiSelTable).Rows.Count > 1 Then
             'esli est neverniy format v combobox1.text. ispravlaem
             Try
-                DTDate(uiSelTable).Rows(DTDate(uiSelTable).Rows.Count - 1).Item(2) = ComboBox1.Text
+                DTData(uiSelTable).Rows(DTData(uiSelTable).Rows.Count - 1).Item(2) = ComboBox1.Text
             Catch ex As Exception
-                DTDate(uiSelTable).Rows(DTDate(uiSelTable).Rows.Count - 1).Item(2) = 0
+                DTData(uiSelTable).Rows(DTData(uiSelTable).Rows.Count - 1).Item(2) = 0
             End Try
         Else
             'v pervoi stroke vsegda 0
-            DTDate(uiSelTable).Rows(DTDate(uiSelTable).Rows.Count - 1).Item(2) = 0
+            DTData(uiSelTable).Rows(DTData(uiSelTable).Rows.Count - 1).Item(2) = 0
         End If
 
         'pokaz strok v datagride
-        If DTDate(uiSelTable).Rows.Count > 7 Then
+        If DTData(uiSelTable).Rows.Count > 7 Then
             'показываем последние заполненные
-            DataGridView1.FirstDisplayedScrollingRowIndex = DTDate(uiSelTable).Rows.Count - 7
+            DataGridView1.FirstDisplayedScrollingRowIndex = DTData(uiSelTable).Rows.Count - 7
         Else
             'otobrazhaem s upravleniem polzovatilesa
             DataGridView1.FirstDisplayedScrollingRowIndex = 0
@@ -93,10 +93,10 @@ Partial Public Class BriraVel
         gr = DataGridView1.CurrentRow
         Try
             'удаление строки из datatable
-            DTDate(uiSelTable).Rows(gr.Index).Delete()
+            DTData(uiSelTable).Rows(gr.Index).Delete()
             'выравниваение нумерации строк
-            For i As Integer = 0 To DTDate(uiSelTable).Rows.Count - 1
-                DTDate(uiSelTable).Rows(i).Item(0) = i + 1
+            For i As Integer = 0 To DTData(uiSelTable).Rows.Count - 1
+                DTData(uiSelTable).Rows(i).Item(0) = i + 1
             Next
         Catch ex As Exception
         End Try
@@ -108,7 +108,7 @@ Partial Public Class BriraVel
         If tsmEng.Checked = True Then UserChoice = MessageBox.Show("You want to delete all Records?", "Attention!", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
         If UserChoice = Windows.Forms.DialogResult.No Then Exit Sub
         ' Clears only the table selected by uiSelTable.
-        DTDate(uiSelTable).Clear()
+        DTData(uiSelTable).Clear()
     End Sub
 #End Region
 
@@ -319,23 +319,23 @@ Partial Public Class BriraVel
         For iCountTab As Integer = 0 To 11
             Try
                 'esli v tablice net dannih to perexod v sleduushuu
-                If DTDate(iCountTab).Rows.Count = 0 Then GoTo nextTab
+                If DTData(iCountTab).Rows.Count = 0 Then GoTo nextTab
                 'esli pervaya stroka nenulevaya=oshibka
-                If DTDate(iCountTab).Rows(0).Item(2) <> 0 Then
+                If DTData(iCountTab).Rows(0).Item(2) <> 0 Then
                     ' In the single-line If form, the Exit Sub belongs to that If. The first
                     ' failing table therefore stops the whole recalculation: later tables are not
                     ' written, and the reset at the end is skipped.
                     If tsmRus.Checked = True Then MessageBox.Show("Данные таблицы тарировки ошибочны! Нагрузка в первой строке должна быть равен 0", "Внимание!") : Exit Sub
                     If tsmEng.Checked = True Then MessageBox.Show("Erroneous Data Table Taring! Volume in the first row must be 0", "Attention!") : Exit Sub
                 End If
-                For iCount As Integer = 0 To DTDate(iCountTab).Rows.Count - 2
+                For iCount As Integer = 0 To DTData(iCountTab).Rows.Count - 2
                     'esli vo vtoroy i d.str. nv nenulevoe ili otricatelnoe=oshibka
-                    If DTDate(iCountTab).Rows(iCount + 1).Item(2) <= 0 Then
+                    If DTData(iCountTab).Rows(iCount + 1).Item(2) <= 0 Then
                         If tsmRus.Checked = True Then MessageBox.Show("Данные таблицы тарировки ошибочны! Объем во второй и далее строках не должен быть равен 0 или отрицательный.", "Внимание!") : Exit Sub
                         If tsmEng.Checked = True Then MessageBox.Show("Erroneous Data Table Taring! The volume in the second and further Lines must not be set to 0 or negative.", "Attention!!") : Exit Sub
                     End If
                     'esli uvelichivaushiisa tablica detektor v sleduushei stroke ne uvelichilsa - oshibka
-                    If DTDate(iCountTab).Rows(iCount).Item(1) >= DTDate(iCountTab).Rows(iCount + 1).Item(1) Then
+                    If DTData(iCountTab).Rows(iCount).Item(1) >= DTData(iCountTab).Rows(iCount + 1).Item(1) Then
                         If tsmRus.Checked = True Then MessageBox.Show("Данные таблицы тарировки ошибочны! Предыдущее значение детектора не может быть больше либо равно следующему.", "Внимание!") : Exit Sub
                         If tsmEng.Checked = True Then MessageBox.Show("Erroneous Data Table Taring! The previous Value of the Detector can not be greater than or equal to the following.", "Attention!") : Exit Sub
                     End If
@@ -351,22 +351,22 @@ Partial Public Class BriraVel
                 DTKoefFile.Rows.Add()
                 ' The lead-in row sits at 99% of the first detector value and has coefficient 0.
                 ' Example: 1000 becomes 990. Storing into a UInteger rounds the product.
-                ui = DTDate(iCountTab).Rows(0).Item(1) * 0.99
+                ui = DTData(iCountTab).Rows(0).Item(1) * 0.99
                 DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(0) = DTKoefFile.Rows.Count
                 DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(1) = ui
                 DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(2) = 0.0
 
                 DTKoefFile.Rows.Add()
-                ui = DTDate(iCountTab).Rows(0).Item(1)
+                ui = DTData(iCountTab).Rows(0).Item(1)
                 DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(0) = DTKoefFile.Rows.Count
                 DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(1) = ui
                 DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(2) = 0.0
 
-                For i As Integer = 1 To DTDate(iCountTab).Rows.Count - 1
+                For i As Integer = 1 To DTData(iCountTab).Rows.Count - 1
                     ' The coefficient is this row's load divided by the detector step from the
                     ' previous row. Example: rows (1000, 0) and (1200, 50) give 50 / 200 = 0.25.
                     ' The checks above make each step positive, so the divisor is never 0.
-                    sng = DTDate(iCountTab).Rows(i).Item(2) / (DTDate(iCountTab).Rows(i).Item(1) - DTDate(iCountTab).Rows(i - 1).Item(1))
+                    sng = DTData(iCountTab).Rows(i).Item(2) / (DTData(iCountTab).Rows(i).Item(1) - DTData(iCountTab).Rows(i - 1).Item(1))
                     'popravka na logiku prohojdeniya po tablice i polucheniye odinakovih koefof
                     If sng <> DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(2) Then
                         DTKoefFile.Rows.Add()
@@ -374,15 +374,15 @@ Partial Public Class BriraVel
                         DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(2) = sng
                     End If
                     'daie i dalshe obem nakapilivaetsa chtob bolshe ne gorel
-                    ui = DTDate(iCountTab).Rows(i).Item(1)
+                    ui = DTData(iCountTab).Rows(i).Item(1)
                     DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(1) = ui
-                    deltaObem = deltaObem + DTDate(iCountTab).Rows(i).Item(2)
+                    deltaObem = deltaObem + DTData(iCountTab).Rows(i).Item(2)
                 Next
                 'obshivka koefficientami do bolshego bezobgichnih chisel
                 DTKoefFile.Rows.Add()
                 ' The closing row sits at 101% of the last detector value and has coefficient
                 ' 1000000. Example: 5000 becomes 5050.
-                ui = DTDate(iCountTab).Rows(DTDate(iCountTab).Rows.Count - 1).Item(1) * 1.01
+                ui = DTData(iCountTab).Rows(DTData(iCountTab).Rows.Count - 1).Item(1) * 1.01
                 DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(0) = DTKoefFile.Rows.Count
                 DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(1) = ui
                 DTKoefFile.Rows(DTKoefFile.Rows.Count - 1).Item(2) = 1000000.0

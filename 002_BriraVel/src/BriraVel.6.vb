@@ -34,13 +34,13 @@ Partial Public Class BriraVel
 #End Region
 
     Private Sub btnExchange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' uiExchange records which source the grid shows: 0 after switching to DTDate, 1 after
+        ' uiExchange records which source the grid shows: 0 after switching to DTData, 1 after
         ' switching to DTKoefFile.
         If uiExchange = 0 Then
             DataGridView1.DataSource = DTKoefFile
             uiExchange = 1
         Else
-            DataGridView1.DataSource = DTDate
+            DataGridView1.DataSource = DTData
             uiExchange = 0
         End If
 
@@ -365,7 +365,7 @@ Partial Public Class BriraVel
 
 #Region "ФАЙЛ: Сохранить данные таблицы тарировки в файл"
     ''' <summary>
-    ''' Writes all twelve tables of DTDate. Each row is three space-separated values, and each table
+    ''' Writes all twelve tables of DTData. Each row is three space-separated values, and each table
     ''' ends with a blank line, which is the layout tsmiLoadTarrFromFile reads. The preset name is
     ''' type, six-digit serial, then yyMMdd_HHmmss. For example, type 70 with serial 1234 gives
     ''' "70001234_" followed by the date and time. Format pads the serial but does not cut serials
@@ -395,11 +395,11 @@ Partial Public Class BriraVel
                 DataGridView1.EndEdit()
 
                 For i = 0 To 11
-                    For y = 0 To DTDate(i).Rows.Count - 1
+                    For y = 0 To DTData(i).Rows.Count - 1
                         'Записываем строки
-                        swSaveCalnedFile.Write(DTDate(i).Rows(y)(0).ToString & " ")
-                        swSaveCalnedFile.Write(DTDate(i).Rows(y)(1).ToString & " ")
-                        swSaveCalnedFile.Write(DTDate(i).Rows(y)(2).ToString & vbCrLf)
+                        swSaveCalnedFile.Write(DTData(i).Rows(y)(0).ToString & " ")
+                        swSaveCalnedFile.Write(DTData(i).Rows(y)(1).ToString & " ")
+                        swSaveCalnedFile.Write(DTData(i).Rows(y)(2).ToString & vbCrLf)
                     Next
                     ' This blank line is the separator the loader splits tables on. An empty
                     ' table is written as just this line and loads back empty. A row whose cells
@@ -448,13 +448,13 @@ Partial Public Class BriraVel
                 ' Each table is cleared just before its rows are read. If a later line throws,
                 ' tables already read hold the file's data, the current one is partial, and the
                 ' rest keep their old rows.
-                DTDate(i).Clear()
+                DTData(i).Clear()
 
                 ' A blank line ends a table. At end of file ReadLine returns Nothing, which VB
                 ' compares equal to "", so a file with fewer than twelve tables leaves the
                 ' remaining ones empty instead of failing.
                 While strReadCalnedFile <> "" 'Строки (0-71)
-                    DTDate(i).Rows.Add()
+                    DTData(i).Rows.Add()
 
 
                     Dim arrReadCalnedFile As String() = strReadCalnedFile.Split(" "c, ControlChars.Tab)
@@ -462,7 +462,7 @@ Partial Public Class BriraVel
                     y = 0 ' Индекс (0-2) 
                     For Each item As String In arrReadCalnedFile 'Записываем строки
                         If item.Trim <> "" Then
-                            DTDate(i).Rows(DTDate(i).Rows.Count - 1).Item(y) = item
+                            DTData(i).Rows(DTData(i).Rows.Count - 1).Item(y) = item
                         End If
                         ' The column index advances even for blank items, so an empty cell written
                         ' as a bare space stays in its own column. A value containing a space or
@@ -551,12 +551,12 @@ Partial Public Class BriraVel
                     For Each groupBoxDial In groupBoxData.Controls
                         If TypeName(groupBoxDial) = "RadioButton" Then
                             Dim Dial As RadioButton = groupBoxDial
-                            ' TabIndex doubles as the index into DTDate. Each of the twelve
+                            ' TabIndex doubles as the index into DTData. Each of the twelve
                             ' buttons needs a distinct TabIndex from 0 to 11, or the grid shows
                             ' the wrong table or the index falls outside the array.
                             If (Dial.TabIndex = CurRadionButton.TabIndex) Then
                                 uiSelTable = CurRadionButton.TabIndex
-                                DataGridView1.DataSource = DTDate(uiSelTable)
+                                DataGridView1.DataSource = DTData(uiSelTable)
                             Else Dial.Checked = False
                             End If
                         End If

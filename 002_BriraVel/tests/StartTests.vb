@@ -22,7 +22,7 @@ Public Module Brira
 
     ''' <summary>Tare table k as the form holds it.</summary>
     Public Function Table(ByVal f As BriraVel.BriraVel, ByVal k As Integer) As DataTable
-        Return CType(Bench.Field(f, "DTDate"), DataTable())(k)
+        Return CType(Bench.Field(f, "DTData"), DataTable())(k)
     End Function
 
     ''' <summary>Clicks a button on its tab, as a user does.</summary>
