@@ -1334,4 +1334,50 @@ Partial Class TorroRa
         Me.PerformLayout()
 
     End Sub
+
+    Friend WithEvents btnKonfig As System.Windows.Forms.Button
+    Friend WithEvents lbTipPribora As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents rbFin As System.Windows.Forms.RadioButton
+    Friend WithEvents rbKline As System.Windows.Forms.RadioButton
+    Friend WithEvents cbPodUpit As System.Windows.Forms.CheckBox
+    Friend WithEvents rbUin As System.Windows.Forms.RadioButton
+    Friend WithEvents btnDownZapis As System.Windows.Forms.Button
+    Friend WithEvents btnAppZapis As System.Windows.Forms.Button
+    Friend WithEvents cbUkorrIn As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents rbPulsInput As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents cbKoeffDifNom As System.Windows.Forms.ComboBox
+    Friend WithEvents cbKoeffDifPeregr As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents cbKoeffDifXX As System.Windows.Forms.ComboBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents rbDatP As System.Windows.Forms.RadioButton
+    Friend WithEvents rbDatG As System.Windows.Forms.RadioButton
+    Friend WithEvents rbDatNot As System.Windows.Forms.RadioButton
+    Friend WithEvents cbIndPeregruza As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents rbKline1Rasxod As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSummModbusProt As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSummOmnicomProt As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSummKLineProt As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents rbRS232On As System.Windows.Forms.RadioButton
+    Friend WithEvents rbRS485On As System.Windows.Forms.RadioButton
+    Friend WithEvents rbKLineOn As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents rbRS485OnOut As System.Windows.Forms.RadioButton
+    Friend WithEvents rbRS232OnOut As System.Windows.Forms.RadioButton
+    Friend WithEvents rbKLineOnOut As System.Windows.Forms.RadioButton
+    Friend WithEvents cbSpeedRS485 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
 End Class
