@@ -523,7 +523,7 @@ Partial Public Class BriraVel
     ''' stored from index 1.
     ''' </summary>
     Function sFormBufRX() As Integer
-        Dim iKolByteRX, iDlinaPacketRX, iPoz, iCntCRC As Integer
+        Dim iKolByteRX, iDlinaPacketRX, iCntCRC As Integer
         ' Проверяем количество байт в приемном буфере порта
         Try
             If (SerialPort1.BytesToRead > 0) Then
