@@ -21,7 +21,6 @@ Partial Public Class TorroRa
         Dim ui32 As UInt32
         Dim d As Decimal
         Dim d1 As Decimal
-        Dim masBytesUint32 As Byte() = New Byte(3) {}
 
         If (bufferRXWork(2) = 128) Then
             ' The serial number is 24-bit little-endian in bytes 6 to 8, byte 6 least significant.
