@@ -11,11 +11,20 @@ done
 runner=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net462/xunit.console.exe
 export LD_PRELOAD=$top/stubs/ptyioctl/ptyioctl.so
 log=$(mktemp)
-xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" 001_TorroRa/tests/bin/Debug/net48/TorroRa.Tests.dll -noshadow 2>&1 | tee -a "$log"
+# Runs one test assembly. Mono now and then crashes in libgdiplus as a run ends and then hangs; a
+# run that ends without its summary line is stopped and run once more.
+suite() {
+    for n in 1 2; do
+        xvfb-run -a -s "-screen 0 1280x1024x24" timeout -k 10 900 mono "$runner" "$1" -noshadow 2>&1 | tee "$log.run"
+        grep -q "Total:" "$log.run" && break
+    done
+    cat "$log.run" >> "$log"
+}
+suite 001_TorroRa/tests/bin/Debug/net48/TorroRa.Tests.dll
 # BriraVel's users run it under a Russian locale (decimal comma), and so do its tests.
-LANG=ru_RU.UTF-8 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" 002_BriraVel/tests/bin/Debug/net48/BriraVel.Tests.dll -noshadow 2>&1 | tee -a "$log"
+LANG=ru_RU.UTF-8 suite 002_BriraVel/tests/bin/Debug/net48/BriraVel.Tests.dll
 sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' "$log" |
     awk '{t += $1; f += $2 + $3; s += $4; n++} END {p = t - f - s; print p " passed, " f " failed"; exit (n < 2 || f > 0 || p == 0)}'
 rc=$?
-rm -f "$log"
+rm -f "$log" "$log.run"
 exit $rc
