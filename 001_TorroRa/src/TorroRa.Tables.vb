@@ -220,23 +220,24 @@ Partial Public Class TorroRa
         End If
 
         Try
-            ' bufferFlashFile is replaced before parsing, so if the parser throws, the buffer
-            ' already holds the new file even though the status says not loaded. The parser is
-            ' the one phases 50 and 450 use for the device type.
-            bufferFlashFile = My.Computer.FileSystem.ReadAllBytes(sfilename)
+            ' The file is parsed from its own array, which replaces bufferFlashFile only once the
+            ' parse has gone through; a refused file leaves bufferFlashFile as it was. The parser
+            ' is the one phases 50 and 450 use for the device type.
+            Dim bufferFile() As Byte = My.Computer.FileSystem.ReadAllBytes(sfilename)
             If iTipPribora = 1 Or (iTipPribora = 2 And iVerHard < 10) Then
                 ' An RS H1.0 file holds bufferFlash as sRazborFlashF1_RS left it, in the F1
                 ' layout; it is moved back so that the parser's own move finds the RS layout.
                 If iTipPribora = 2 Then
                     For i = 0 To 1024 - 1
-                        bufferFlashFile(4096 + i) = bufferFlashFile(2048 + i)
-                        bufferFlashFile(2048 + i) = bufferFlashFile(1024 + i)
+                        bufferFile(4096 + i) = bufferFile(2048 + i)
+                        bufferFile(2048 + i) = bufferFile(1024 + i)
                     Next
                 End If
-                sRazborFlashF1_RS(bufferFlashFile)
+                sRazborFlashF1_RS(bufferFile)
             Else
-                sRazborFlashRS_CAN(bufferFlashFile)
+                sRazborFlashRS_CAN(bufferFile)
             End If
+            bufferFlashFile = bufferFile
 
             If tsmRus.Checked Then tsslbLoadInd.Text = "Данные загружены"
             If tsmEng.Checked Then tsslbLoadInd.Text = "Data is loaded"

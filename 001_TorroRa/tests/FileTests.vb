@@ -39,6 +39,23 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub ARefusedFileLeavesTheSaveToTheDeviceWorking()
+        Using b As New Bench("F1")
+            Dim f = Open(b)
+            Assert.True(Loaded(f))
+            Dim sFile As String = Path.Combine(b.Folder, "short.sav")
+            File.WriteAllText(sFile, "0123456789")
+            b.Inputs.Enqueue(sFile)
+            f.tsmiLoadKonfFromFile.PerformClick()
+            Assert.Equal("Error! Data is not loaded!", f.tsslbLoadInd.Text)
+            f.TabControl1.SelectedTab = f.TabPage1
+            f.btnSaveDataImp.PerformClick()
+            Assert.True(Reread(f))
+            Assert.Empty(b.Messages)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SavesAndLoadsTheTareTable()
         Using b As New Bench("F1")
             Dim f = Open(b)

@@ -451,10 +451,12 @@ nextTab:
         Dim strPathToFile As String
         If OpenFileDialog1.FileName > "" Then strPathToFile = OpenFileDialog1.FileName Else Exit Sub
         Try
-            ' The array is replaced by the file contents, so its length follows the file. Read and
-            ' parse errors only change the status text.
-            bufferFlashFile = My.Computer.FileSystem.ReadAllBytes(strPathToFile)
-            sRazborFlash(bufferFlashFile)
+            ' The file is parsed from its own array, which replaces bufferFlashFile, and so its
+            ' length, only once the parse has gone through. Read and parse errors only change the
+            ' status text.
+            Dim bufferFile() As Byte = My.Computer.FileSystem.ReadAllBytes(strPathToFile)
+            sRazborFlash(bufferFile)
+            bufferFlashFile = bufferFile
             If tsmRus.Checked = True Then tsslbLoadInd.Text = "Данные загружены"
             If tsmEng.Checked = True Then tsslbLoadInd.Text = "Data is loaded"
         Catch ex As Exception

@@ -37,6 +37,22 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub ARefusedFileLeavesTheSaveToTheDeviceWorking()
+        Using b As New Bench("BV6")
+            Dim f = Open(b)
+            Assert.True(Loaded(f))
+            Dim sFile As String = Path.Combine(b.Folder, "short.sav")
+            File.WriteAllText(sFile, "0123456789")
+            b.Inputs.Enqueue(sFile)
+            f.tsmiLoadKonfFromFile.PerformClick()
+            Assert.Equal("Error! Data is not loaded!", f.tsslbLoadInd.Text)
+            Click(f, f.TabPage1, f.btnKonfig)
+            Assert.True(CInt(Bench.Field(f, "iFaza")) = 100 AndAlso Loaded(f))
+            Assert.Empty(b.Messages)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TaringFileSavesAndLoadsEveryTable()
         Using b As New Bench("BV12")
             Dim f = Open(b)
