@@ -46,8 +46,7 @@ Public Class FileTests
             b.Inputs.Enqueue(sFile)
             f.tsmiLoadKonfFromFile.PerformClick()
             Assert.Equal("Error! Data is not loaded!", f.tsslbLoadInd.Text)
-            Click(f, f.TabPage1, f.btnKonfig)
-            Assert.True(CInt(Bench.Field(f, "iFaza")) = 100 AndAlso Loaded(f))
+            Assert.True(SaveTests.Saved(f, f.TabPage1, f.btnKonfig))
             Assert.Empty(b.Messages)
         End Using
     End Sub

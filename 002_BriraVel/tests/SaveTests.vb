@@ -1,7 +1,7 @@
 Public Class SaveTests
 
     ''' <summary>Saves with the given button and waits until the device is read again.</summary>
-    Private Shared Function Saved(ByVal f As BriraVel.BriraVel, ByVal oPage As TabPage, ByVal oButton As Button) As Boolean
+    Friend Shared Function Saved(ByVal f As BriraVel.BriraVel, ByVal oPage As TabPage, ByVal oButton As Button) As Boolean
         Click(f, oPage, oButton)
         Return CInt(Bench.Field(f, "iFaza")) = 100 AndAlso Loaded(f)
     End Function
